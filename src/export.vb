@@ -1,0 +1,248 @@
+Imports System.Security.Cryptography
+Imports System.Data
+Imports System.Data.SqlClient
+Imports System.Data.OleDb
+Imports System.Management
+Imports Microsoft
+Imports CrystalDecisions.CrystalReports
+Imports CrystalDecisions.Shared
+Imports CrystalDecisions.ReportSource
+Imports ADODB
+Imports Microsoft.VisualBasic.DateAndTime
+
+
+Partial Public Class export
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Loads the selected employee's punches for the chosen dates into task_table, labels each one,
+    ''' flags unmatched check-ins and check-outs in CHECKINOUT.repeat, then colours the grid rows by
+    ''' status.
+    ''' </summary>
+    Public Sub put_task()
+        Dim mm, dd, yy As Integer
+        ' With no employee selected, the grid is emptied and nothing is queried.
+        If ComboBox2.Text = "" Then
+            task_table.Clear()
+            Exit Sub
+        End If
+        Dim rs1 As Recordset
+        xp_tsk = True
+        rs1 = New Recordset
+        ' The upper bound is one day after D4 and is inclusive, so all of D4 is covered. For
+        ' example, D3 = 1 Mar and D4 = 5 Mar read from 1 Mar 00:00 up to 6 Mar 00:00. The pairing
+        ' pass below depends on the rows coming in CHECKTIME order.
+        rs1.Open("SELECT CHECKINOUT.*,calc_period.calc_period_name, emp_data.em_name, emp_data.Period, emp_data.hour, emp_data.hourn, Period.p_name FROM " & "CHECKINOUT " & "LEFT OUTER JOIN calc_period ON CHECKINOUT.calc_p_id = calc_period.calc_period_id LEFT OUTER JOIN " & "emp_data ON CHECKINOUT.USERID = emp_data.em_code LEFT OUTER JOIN Period ON CHECKINOUT.p_code = Period.p_code" & " where (CHECKTIME >='" & D3.Value.Date & "' and CHECKTIME <='" & DateAdd(DateInterval.Day, 1, D4.Value.Date) & "') " & " and em_code = " & Val(ComboBox2.SelectedValue) & " order by em_code,CHECKTIME,CHECKTYPE", db)
+
+        yyy = False
+        Dim f As Boolean
+        Dim j As Byte
+        j = 0
+        Dim rs15 As Recordset
+        Dim mdr As DataRow
+        Dim e As Integer
+        Dim w1, w2 As DateTime
+        Dim c, h As Integer
+        Dim aaaa As DateTime
+        Dim xy As Integer
+        f = True
+        rs15 = New Recordset
+        task_table.Clear()
+        While Not rs1.EOF
+
+            mdr = task_table.NewRow
+            ' rs15 is reused for every punch. State 1 means it is open, and it has to be closed
+            ' before it can be opened again.
+            If rs15.State = 1 Then
+                rs15.Close()
+            End If
+            rs15.Open("select * from period where emp_code =" & Val(ComboBox2.SelectedValue) _
+                      & " and p_code = " & IIf(IsDBNull(rs1.Fields("p_code").Value), 0, rs1.Fields("p_code").Value), db)
+            If rs1.Fields("Hour").Value = 0 Then
+                mdr.Item(0) = IIf(IsDBNull(rs1.Fields("USERID").Value), "", rs1.Fields("USERID").Value)
+                mdr.Item(1) = IIf(IsDBNull(rs1.Fields("em_name").Value), "", rs1.Fields("em_name").Value)
+                mdr.Item(2) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                mdr.Item(6) = IIf(IsDBNull(rs1.Fields("p_name").Value), "", rs1.Fields("p_name").Value)
+                mdr.Item(8) = IIf(IsDBNull(rs1.Fields("calc_period_name").Value), "", rs1.Fields("calc_period_name").Value)
+                mdr.Item(9) = IIf(IsDBNull(rs1.Fields("calc_p_id").Value), 0, rs1.Fields("calc_p_id").Value)
+                mdr.Item(7) = False
+                mdr.Item(14) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+
+                If IIf(IsDBNull(rs1.Fields("calc_p_id").Value), 0, rs1.Fields("calc_p_id").Value) <> 0 Then
+                    mdr.Item(10) = True
+                Else
+                    mdr.Item(10) = False
+                End If
+                mmm = False
+                ' Column 11 holds the in/out type used for pairing: 0 is a check-in, 1 is a
+                ' check-out and 2 is any other punch. Column 15 holds the status code that picks
+                ' the row colour.
+                If rs1.Fields("CHECKTYPE").Value = xinvar Then
+
+
+                    ' A check-in with no period row for this employee and period code is marked as
+                    ' attendance outside the period times (status 1).
+                    If rs15.RecordCount = 0 Then
+                        mdr.Item(5) = "حضور خارج مواعيد الفترات"
+                        mdr.Item(15) = 1
+
+
+                    End If
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(11) = 0
+                ElseIf rs1.Fields("CHECKTYPE").Value = "A" Then
+                    mdr.Item(5) = "أجازة"
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(4) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+
+                    mdr.Item(15) = 2
+                    mdr.Item(11) = 2
+                ElseIf rs1.Fields("CHECKTYPE").Value = "R" Then
+                    mdr.Item(5) = "غير محدد"
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(15) = 3
+                    mdr.Item(11) = 2
+                ElseIf rs1.Fields("CHECKTYPE").Value = "B" Then
+                    mdr.Item(5) = "غياب بإذن"
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(15) = 4
+                    mdr.Item(11) = 2
+                ElseIf rs1.Fields("CHECKTYPE").Value = "X" Then
+                    mdr.Item(5) = "غياب بدون إذن"
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(15) = 5
+                    mdr.Item(11) = 2
+                ElseIf rs1.Fields("CHECKTYPE").Value = xoutvar Then
+                    mdr.Item(6) = IIf(IsDBNull(rs1.Fields("p_name").Value), "", rs1.Fields("p_name").Value)
+                    mdr.Item(4) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(11) = 1
+                End If
+            ElseIf rs1.Fields("Hour").Value = 1 Then
+                yyy = True
+                mdr.Item(0) = IIf(IsDBNull(rs1.Fields("USERID").Value), "", rs1.Fields("USERID").Value)
+                mdr.Item(1) = IIf(IsDBNull(rs1.Fields("em_name").Value), "", rs1.Fields("em_name").Value)
+                mdr.Item(2) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+
+                mdr.Item(8) = IIf(IsDBNull(rs1.Fields("calc_period_name").Value), "", rs1.Fields("calc_period_name").Value)
+                mdr.Item(9) = IIf(IsDBNull(rs1.Fields("calc_p_id").Value), 0, rs1.Fields("calc_p_id").Value)
+                mdr.Item(14) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+
+                mdr.Item(7) = False
+
+                If IIf(IsDBNull(rs1.Fields("calc_p_id").Value), 0, rs1.Fields("calc_p_id").Value) <> 0 Then
+                    mdr.Item(10) = True
+                Else
+                    mdr.Item(10) = False
+                End If
+                mdr.Item(6) = "ساعات عمل"
+                If rs1.Fields("CHECKTYPE").Value = xinvar Then
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", Format(rs1.Fields("CHECKTIME").Value, "HH:mm:ss tt"))
+                    aaaa = rs1.Fields("CHECKTIME").Value
+                    mdr.Item(11) = 0
+
+                ElseIf rs1.Fields("CHECKTYPE").Value = "A" Then
+                    mdr.Item(5) = "أجازة"
+
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(11) = 2
+                    mdr.Item(15) = 2
+                ElseIf rs1.Fields("CHECKTYPE").Value = "R" Then
+                    mdr.Item(5) = "غير محدد"
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(11) = 2
+                    mdr.Item(15) = 3
+                ElseIf rs1.Fields("CHECKTYPE").Value = "B" Then
+                    mdr.Item(5) = "غياب بإذن"
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(11) = 2
+                    mdr.Item(15) = 4
+                ElseIf rs1.Fields("CHECKTYPE").Value = "X" Then
+                    mdr.Item(5) = "غياب بدون إذن"
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
+                    mdr.Item(11) = 2
+                    mdr.Item(15) = 5
+                ElseIf rs1.Fields("CHECKTYPE").Value = xoutvar Then
+                    mdr.Item(4) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", Format(rs1.Fields("CHECKTIME").Value, "HH:mm:ss tt"))
+                    mdr.Item(11) = 1
+                End If
+            End If
+            task_table.Rows.Add(mdr)
+            rs1.MoveNext()
+            f = False
+
+        End While
+
+        rs1.Close()
+        xp_tsk = False
+        c = 3
+        ' Clears the flags on every punch of this employee, not only the shown dates, so only the
+        ' pairs found by this run stay flagged.
+        db.Execute("Update checkinout set repeat = null where userid = " & ComboBox2.SelectedValue)
+        xy = 0
+        For Each dr As DataRow In task_table.Rows
+            ' A row is unmatched when its in/out type equals the previous in/out type. Type 2 rows
+            ' (leave, absence, undefined) are skipped and leave c as it was, so they never split a
+            ' pair. c starts at 3, so the first row can never match.
+            If IIf(IsDBNull(dr.Item(11)), 0, dr.Item(11)) <> 2 And IIf(IsDBNull(dr.Item(11)), 0, dr.Item(11)) = c Then
+                If dr.Item(11) = 0 Then
+                    ' Two check-ins in a row: the earlier one, at index mm, is the one without a
+                    ' check-out. The row at index 0 is never relabelled here.
+                    If mm > 0 Then
+                        task_table.Rows(mm).Item(13) = 10
+                        task_table.Rows(mm).Item(5) = "حضور بدون انصراف"
+                        task_table.Rows(mm).Item(15) = 6
+                    End If
+                    w1 = dr.Item(2)
+                    w2 = dr.Item(3)
+                    aaaa = task_table.Rows(mm).Item(14)
+                    ' The flag is matched on CHECKTIME alone, taken from column 14, which keeps
+                    ' the raw time even where column 3 holds a formatted one.
+                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & aaaa & "'")
+                Else
+                    ' Two check-outs in a row: the current row is the one without a check-in, so
+                    ' mm is moved to it before its time is flagged.
+                    dr.Item(13) = 10
+                    dr.Item(5) = "انصراف بدون حضور"
+                    mm = xy
+                    w1 = dr.Item(2)
+                    w2 = dr.Item(4)
+                    aaaa = task_table.Rows(mm).Item(14)
+                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & aaaa & "'")
+                    task_table.Rows(mm).Item(15) = 6
+
+                End If
+            Else
+            End If
+
+
+            ' Only check-in and check-out rows update the last type and its row index.
+            If IIf(IsDBNull(dr.Item(11)), 0, dr.Item(11)) <> 2 Then
+                c = Val(IIf(IsDBNull(dr.Item(11)), 0, dr.Item(11)))
+                mm = xy
+                yy = 0
+            Else
+
+            End If
+
+            xy = xy + 1
+        Next
+        ' The colour comes from the status code in cell 15: 1 and 4 are yellow, 2 pale green, 3
+        ' tomato, 5 green-yellow and 6 pink. Rows with any other code keep their current style.
+        For i As Integer = 0 To DG1.Rows.Count - 1
+            If IIf(IsDBNull(DG1.Rows(i).Cells(15).Value), 0, DG1.Rows(i).Cells(15).Value) = 1 Then
+                DG1.Rows(i).DefaultCellStyle.BackColor = Color.Yellow
+            ElseIf IIf(IsDBNull(DG1.Rows(i).Cells(15).Value), 0, DG1.Rows(i).Cells(15).Value) = 2 Then
+                DG1.Rows(i).DefaultCellStyle.BackColor = Color.PaleGreen
+            ElseIf IIf(IsDBNull(DG1.Rows(i).Cells(15).Value), 0, DG1.Rows(i).Cells(15).Value) = 3 Then
+                DG1.Rows(i).DefaultCellStyle.BackColor = Color.Tomato
+            ElseIf IIf(IsDBNull(DG1.Rows(i).Cells(15).Value), 0, DG1.Rows(i).Cells(15).Value) = 4 Then
+                DG1.Rows(i).DefaultCellStyle.BackColor = Color.Yellow
+            ElseIf IIf(IsDBNull(DG1.Rows(i).Cells(15).Value), 0, DG1.Rows(i).Cells(15).Value) = 5 Then
+                DG1.Rows(i).DefaultCellStyle.BackColor = Color.GreenYellow
+            ElseIf IIf(IsDBNull(DG1.Rows(i).Cells(15).Value), 0, DG1.Rows(i).Cells(15).Value) = 6 Then
+                DG1.Rows(i).DefaultCellStyle.BackColor = Color.Pink
+            End If
+        Next
+    End Sub
+
+End Class
