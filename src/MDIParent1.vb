@@ -199,7 +199,6 @@ chk_done:
             write_log("mdi >>>>> 2 -- " + xsqlserver)
             xserv_net = 1
         End If
-        On Error GoTo 0
 
         Dim rVal As Integer
         Dim xppp As String
@@ -210,6 +209,7 @@ chk_done:
         If SetLocaleInfo(rVal, LOCALE_SSHORTDATE, xppp) = True Then
         Else
         End If
+        On Error GoTo 0
 
 
         xsqldata = decod_txt(Trim(xt.xdata))

@@ -525,7 +525,7 @@ rer:
         End While
         write_log("chk --- x3 ")
         rs.Close()
-        xday = Day(rSp_date.Date)
+        xday = DateAndTime.Day(rSp_date.Date)
         xmon = Month(rSp_date.Date)
         xchk = Val(Mid(Trim(Str(Year(rSp_date.Date))), 3, 2))
         If xday = xchk Then
@@ -603,7 +603,7 @@ rer2:
         Next
         write_log("cha --- do 1")
         sys_data = Now.Date
-        xday = Day(sys_data)
+        xday = DateAndTime.Day(sys_data)
         yxmon = Month(sys_data)
         xchk = Val(Mid(Trim(Str(Year(sys_data))), 3, 2))
         If xday = xchk Then

@@ -1,0 +1,47 @@
+Public Class emp_data1
+    Inherits Form
+End Class
+Public Class User_data1
+    Inherits Form
+End Class
+Public Class depart1
+    Inherits Form
+End Class
+Public Class jop1
+    Inherits Form
+End Class
+Public Class zero
+    Inherits Form
+End Class
+Public Class in_out
+    Inherits Form
+End Class
+Public Class in_out2
+    Inherits Form
+End Class
+Public Class absent
+    Inherits Form
+End Class
+Public Class over1
+    Inherits Form
+    Public xtype As Integer
+    Public Sub put_d()
+    End Sub
+End Class
+Public Class loan1
+    Inherits Form
+    Public Sub put_d2()
+    End Sub
+End Class
+Public Class maint_src
+    Inherits Form
+End Class
+Public Class prd_add
+    Inherits Form
+End Class
+Partial Public Class export
+    Dim task_table As New DataTable
+    Dim yyy, mmm As Integer
+    Sub put_prd()
+    End Sub
+End Class

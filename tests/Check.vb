@@ -1,0 +1,47 @@
+' Assertions for the tests.
+Public Module Check
+    Public Sub [True](ByVal condition As Boolean, ByVal what As String)
+        If Not condition Then Throw New Exception("expected: " & what)
+    End Sub
+
+    Public Sub [False](ByVal condition As Boolean, ByVal what As String)
+        If condition Then Throw New Exception("not expected: " & what)
+    End Sub
+
+    Public Sub Equal(ByVal expected As Object, ByVal actual As Object, Optional ByVal what As String = "")
+        If Not Object.Equals(Normal(expected), Normal(actual)) Then Throw New Exception("expected " & Show(expected) & " but got " & Show(actual) & If(what = "", "", " (" & what & ")"))
+    End Sub
+
+    Private Function Normal(ByVal v As Object) As Object
+        If v Is Nothing OrElse IsDBNull(v) Then Return Nothing
+        If TypeOf v Is Single OrElse TypeOf v Is Double OrElse TypeOf v Is Decimal OrElse TypeOf v Is Integer OrElse TypeOf v Is Short OrElse TypeOf v Is Long Then Return Math.Round(CDbl(v), 2)
+        Return v
+    End Function
+
+    Private Function Show(ByVal v As Object) As String
+        If v Is Nothing OrElse IsDBNull(v) Then Return "NULL"
+        Return "'" & v.ToString() & "'"
+    End Function
+
+    ''' <summary>The rows of a query, each as its values joined by "|".</summary>
+    Public Function Rows(ByVal sql As String) As List(Of String)
+        Dim l As New List(Of String)
+        Dim rs As New ADODB.Recordset
+        rs.Open(sql, db)
+        While Not rs.EOF
+            Dim v As New List(Of String)
+            For i = 0 To rs.Fields.Count - 1
+                Dim x = rs.Fields(i).Value
+                v.Add(If(IsDBNull(x), "NULL", If(TypeOf x Is Date, Format(x, "yyyy-MM-dd HH:mm"), CStr(x))))
+            Next
+            l.Add(String.Join("|", v))
+            rs.MoveNext()
+        End While
+        rs.Close()
+        Return l
+    End Function
+
+    Public Sub Lines(ByVal expected As String(), ByVal actual As List(Of String))
+        Equal(String.Join(Environment.NewLine, expected), String.Join(Environment.NewLine, actual))
+    End Sub
+End Module
