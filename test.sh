@@ -11,6 +11,6 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
   sleep 1
 fi
-dotnet build tests/Employ.Tests.vbproj -nologo -v q
+dotnet build tests/Employ.Tests.vbproj -nologo -v q -clp:ErrorsOnly
 cd tests/bin/Debug/net48
 MONO_IOMAP=all mono Employ.Tests.exe "$@"

@@ -106,11 +106,14 @@ Public Class calc_sale
         DG1.Columns(20).Visible = True
         DG1.Columns(9).Visible = False
 
-        Dim adp As SqlClient.SqlDataAdapter
         Dim rs = New ADODB.RecordsetClass
         acc_table.Clear()
-        adp = New SqlClient.SqlDataAdapter("select calc_period_id as code,calc_period_name as name from calc_period ", cnn)
-        adp.Fill(acc_table)
+        rs.Open("select calc_period_id as code,calc_period_name as name from calc_period ", db)
+        Do While Not rs.EOF
+            acc_table.Rows.Add(rs.Fields("code").Value, rs.Fields("name").Value)
+            rs.MoveNext()
+        Loop
+        rs.Close()
         ' No period is preselected, and the calculation checks the combo text before it runs.
         ComboBox2.SelectedIndex = -1
 

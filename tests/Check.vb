@@ -45,3 +45,32 @@ Public Module Check
         Equal(String.Join(Environment.NewLine, expected), String.Join(Environment.NewLine, actual))
     End Sub
 End Module
+
+' Acting on forms as a user would.
+Friend Module Act
+    ''' <summary>Clicks a button (or any control) as the mouse would, on whichever tab it stands.</summary>
+    Public Sub Press(ByVal c As Control)
+        Invoke(c, "OnClick")
+        Dialogs.Pump()
+    End Sub
+
+    ''' <summary>Leaves a box as Tab does: its Validated handlers run.</summary>
+    Public Sub Leave(ByVal c As Control)
+        Invoke(c, "OnValidated")
+    End Sub
+
+    Private Sub Invoke(ByVal c As Control, ByVal name As String)
+        Try
+            GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+        Catch ex As Reflection.TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+        End Try
+    End Sub
+
+    ''' <summary>The program's default instance of a form.</summary>
+    Friend ReadOnly Property Forms As Global.Employ.My.MyProject.MyForms
+        Get
+            Return Global.Employ.My.MyProject.Forms
+        End Get
+    End Property
+End Module
