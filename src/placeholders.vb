@@ -33,9 +33,6 @@ Public Class loan1
     Public Sub put_d2()
     End Sub
 End Class
-Public Class maint_src
-    Inherits Form
-End Class
 Public Class prd_add
     Inherits Form
 End Class

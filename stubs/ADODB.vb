@@ -549,11 +549,20 @@ Namespace Global.ADODB
                                          End If
                                          Return s
                                      End Function)
+            ' INSERT ... SELECT of bare values: PostgreSQL types the selected literals as text.
+            Dim bare = Regex.Match(sql, "^(\s*insert\s+into\s+[^(]+\([^)]*\)\s*)select\s+(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            If bare.Success AndAlso Not Regex.IsMatch(StripQuoted(bare.Groups(2).Value), "\bfrom\b", RegexOptions.IgnoreCase) Then
+                sql = bare.Groups(1).Value & "values (" & bare.Groups(2).Value & ")"
+            End If
             Dim alter = Regex.Match(sql, "^(\s*alter\s+table\s+\S+\s+)add\s+(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             If alter.Success Then
                 sql = alter.Groups(1).Value & String.Join(", ", SplitTop(alter.Groups(2).Value).Select(Function(c) "add " & c))
             End If
             Return sql
+        End Function
+
+        Private Function StripQuoted(ByVal s As String) As String
+            Return Regex.Replace(s, "'([^']|'')*'", "''")
         End Function
 
         ' Splits a column list at the commas that stand outside parentheses.

@@ -40,7 +40,8 @@ Public Module Dialogs
             If i >= 0 Then
                 Dim a = actions(i).Value
                 actions.RemoveAt(i)
-                a(f)
+                ' Posted, so that this tick ends and can answer the boxes that the action opens.
+                f.BeginInvoke(Sub() a(f))
                 Return
             End If
         Next

@@ -57,6 +57,6 @@ Public Class Runner
             If line.Trim() <> "" AndAlso Not line.StartsWith("--") Then db.Execute(line)
         Next
         xuser = "" : xuser_code = 1 : xuser_perm = New String("1"c, 254) : xu_p = 1
-        xapp = "" : C_ver = qver
+        xapp = "" : qver = 2025 : C_ver = qver : no_date = Now : z_t = "0" : xgenpass = ""
     End Sub
 End Class
