@@ -765,4 +765,27 @@ rer2:
     End Function
 
 
+    ''' <summary>
+    ''' Parameters are positional and are appended in the order of the ? marks.
+    ''' </summary>
+    Public Function CreateCommand(ByVal sql As String, ByVal ParamArray values() As Object) As ADODB.Command
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = db
+        cmd.CommandType = ADODB.CommandTypeEnum.adCmdText
+        cmd.CommandText = sql
+        For Each v As Object In values
+            ' Only Double values are bound as numbers; all others are bound as text.
+            If TypeOf v Is Double Then
+                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, v))
+            Else
+                ' Nothing and DBNull are bound as an empty string, not as NULL.
+                Dim s As String = If(v Is Nothing OrElse IsDBNull(v), "", CStr(v))
+                ' The size is kept at least 1 so an empty string still gets a positive declared
+                ' size.
+                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, s.Length), s))
+            End If
+        Next
+        Return cmd
+    End Function
+
 End Module

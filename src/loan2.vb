@@ -47,14 +47,14 @@ Public Class loan2
         put_d()
 
         If xnew_ = True Then
-            ComboBox1.SelectedValue = xem_code
+            ComboBox1.SelectedValue = CStr(xem_code)
 
         Else
             Dim rs As New Recordset
             Dim rs2 As New Recordset
             rs.Open("select * from loan where lo_code = " & xcode, db)
             If rs.RecordCount > 0 Then
-                ComboBox1.SelectedValue = rs.Fields("emp_code").Value
+                ComboBox1.SelectedValue = CStr(rs.Fields("emp_code").Value)
                 D1.Value = rs.Fields("date").Value
                 TextBox2.Text = rs.Fields("aml").Value
 
@@ -116,7 +116,7 @@ Public Class loan2
         ' has to choose. MoveFirst is needed because the loop left the cursor at EOF.
         If p.RecordCount = 1 Then
             p.MoveFirst()
-            ComboBox1.SelectedValue = p.Fields("em_code").Value
+            ComboBox1.SelectedValue = CStr(p.Fields("em_code").Value)
         Else
             ComboBox1.SelectedIndex = -1
         End If

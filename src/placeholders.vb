@@ -1,6 +1,3 @@
-Public Class emp_data1
-    Inherits Form
-End Class
 Public Class User_data1
     Inherits Form
 End Class
