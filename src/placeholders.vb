@@ -1,15 +1,3 @@
-Public Class User_data1
-    Inherits Form
-End Class
-Public Class depart1
-    Inherits Form
-End Class
-Public Class jop1
-    Inherits Form
-End Class
-Public Class zero
-    Inherits Form
-End Class
 Public Class in_out
     Inherits Form
 End Class
