@@ -65,12 +65,39 @@ Public Class in_out3
 
         rs.Close()
         rsr = New Recordset
-        rsx = New Recordset
 
+        x = get_pcode(Val(TextBox1.Text), t1)
+
+        ' Removing the employee's records for the chosen date first means saving again replaces
+        ' that day's pair instead of adding more.
+        db.Execute("delete from tmpcheck WHERE (tmpcheck.tuserid = " & Val(TextBox1.Text) & ") and convert(date,[tCHECKTIME])  ='" & d3.Value.Date & "'  ")
+        t1 = New Date(d3.Value.Year, d3.Value.Month, d3.Value.Day, D1.Value.Hour, D1.Value.Minute, 0)
+        ' The arrival time from D1 is saved as type 'I' and the departure time from D2 as 'O'.
+        ' put_d shows 'I' under column 2 and every other type under column 3, so change both
+        ' places together.
+        db.Execute("INSERT INTO tmpcheck (tuserid, tchecktype, tchecktime,tpcode) select '" & Replace(TextBox1.Text, "'", "''") & "','I','" & t1 & "'," & x)
+
+        t1 = New Date(d3.Value.Year, d3.Value.Month, d3.Value.Day, D2.Value.Hour, D2.Value.Minute, 0)
+        db.Execute("INSERT INTO tmpcheck (tuserid, tchecktype, tchecktime,tpcode) select '" & Replace(TextBox1.Text, "'", "''") & "','O','" & t1 & "'," & x)
+
+        TextBox1.Text = ""
+        TextBox2.Text = ""
+        Me.TextBox1.Focus()
+        put_d()
+    End Sub
+    ''' <summary>
+    ''' The shift (p_code) of the employee's that the time t1 falls in, its window widened by the
+    ''' allowances; 0 when none. in_out and absent match their punches by it too.
+    ''' </summary>
+    Friend Shared Function get_pcode(ByVal xemp As Integer, ByVal t1 As Date) As Integer
+        Dim rsx As New Recordset
+        Dim dy1, dy5 As Date
+        Dim i2, i3, i, x As Integer
+        Dim t4, t5, t6 As Date
         dy1 = New Date(599266080000000000)
         dy1 = New Date(599266080000000000)
 
-        rsx.Open("select * from period where emp_code = " & Val(TextBox1.Text), db)
+        rsx.Open("select * from period where emp_code = " & xemp, db)
 
         ' Both products are used as minute counts by DateAdd below.
         i2 = xcom_allow_b * 60
@@ -130,24 +157,8 @@ Public Class in_out3
             Next
         End If
         rsx.Close()
-
-        ' Removing the employee's records for the chosen date first means saving again replaces
-        ' that day's pair instead of adding more.
-        db.Execute("delete from tmpcheck WHERE (tmpcheck.tuserid = " & Val(TextBox1.Text) & ") and convert(date,[tCHECKTIME])  ='" & d3.Value.Date & "'  ")
-        t1 = New Date(d3.Value.Year, d3.Value.Month, d3.Value.Day, D1.Value.Hour, D1.Value.Minute, 0)
-        ' The arrival time from D1 is saved as type 'O' and the departure time from D2 as 'I'.
-        ' put_d shows 'I' under column 2 and every other type under column 3, so change both
-        ' places together.
-        db.Execute("INSERT INTO tmpcheck (tuserid, tchecktype, tchecktime,tpcode) select '" & Replace(TextBox1.Text, "'", "''") & "','O','" & t1 & "'," & x)
-
-        t1 = New Date(d3.Value.Year, d3.Value.Month, d3.Value.Day, D2.Value.Hour, D2.Value.Minute, 0)
-        db.Execute("INSERT INTO tmpcheck (tuserid, tchecktype, tchecktime,tpcode) select '" & Replace(TextBox1.Text, "'", "''") & "','I','" & t1 & "'," & x)
-
-        TextBox1.Text = ""
-        TextBox2.Text = ""
-        Me.TextBox1.Focus()
-        put_d()
-    End Sub
+        Return x
+    End Function
     Sub put_d()
         Dim c As String
         Dim rs As Recordset

@@ -1,12 +1,3 @@
-Public Class in_out
-    Inherits Form
-End Class
-Public Class in_out2
-    Inherits Form
-End Class
-Public Class absent
-    Inherits Form
-End Class
 Public Class over1
     Inherits Form
     Public xtype As Integer
