@@ -144,6 +144,7 @@ Partial Public Class export
                                         rscheck!CHECKTYPE = "R"
                                     End If
                                 End If
+                                rs5.Close()
                             End If
 
                         End If
@@ -210,6 +211,7 @@ Partial Public Class export
                                 End If
 
                             End If
+                            rs5.Close()
                         End If
                     End If
                     If rscheck.State = 1 Then rscheck.Close()

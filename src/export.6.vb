@@ -125,6 +125,7 @@ Partial Public Class export
             rs.Fields("sensorid").Value = 1
             rs.Fields("CHECKTIME").Value = dttime
         Loop
+        rs.Update()
         sr.Close()
 
     End Sub

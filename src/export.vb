@@ -15,6 +15,85 @@ Partial Public Class export
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' The grid's rows, one a punch: 0 user id, 1 name, 2 punch time, 3 check-in, 4 check-out,
+    ''' 5 status, 6 shift, 7 tick (delete, fill shift), 8 accounting period, 9 its id, 10 tick
+    ''' (accounting period), 11 in/out type, 12 unused, 13 repeat flag, 14 raw punch time, 15 status code.
+    ''' </summary>
+    Dim task_table As New DataTable
+    Dim emp_table, emp_table2, prd_table, acc_table As New DataTable
+    Dim yyy, mmm As Boolean
+
+    Private Sub export_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim rs As New Recordset
+        For Each c In New String() {"الكود", "الاسم", "التاريخ", "حضور", "انصراف", "ملاحظات", "الفترة", "تحديد", "فترة الحساب", "كود فترة الحساب", "فترة", "النوع", "-", "تكرار", "الوقت", "الحالة"}
+            task_table.Columns.Add(c, GetType(Object))
+        Next
+        task_table.Columns(7).DataType = GetType(Boolean)
+        task_table.Columns(10).DataType = GetType(Boolean)
+        DG1.DataSource = task_table
+        For i As Integer = 0 To 15
+            DG1.Columns(i).ReadOnly = i <> 7 And i <> 10
+            DG1.Columns(i).Visible = i < 11
+        Next
+        DG1.Columns(1).Width = 180
+        DG1.Columns(2).DefaultCellStyle.Format = "yyyy/MM/dd"
+        DG1.Columns(3).DefaultCellStyle.Format = "hh:mm tt"
+        DG1.Columns(4).DefaultCellStyle.Format = "hh:mm tt"
+        DG1.Columns(9).Visible = False
+        emp_table.Columns.Add("code", GetType(String))
+        emp_table.Columns.Add("name", GetType(String))
+        rs.Open("select em_code, em_name from emp_data order by em_code", db)
+        Do While Not rs.EOF
+            emp_table.Rows.Add(rs.Fields("em_code").Value, rs.Fields("em_name").Value)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        emp_table2 = emp_table.Copy()
+        ComboBox1.DisplayMember = "name"
+        ComboBox1.ValueMember = "code"
+        ComboBox1.DataSource = emp_table
+        prd_table.Columns.Add("code", GetType(String))
+        prd_table.Columns.Add("name", GetType(String))
+        ComboBox3.DisplayMember = "name"
+        ComboBox3.ValueMember = "code"
+        ComboBox3.DataSource = prd_table
+        acc_table.Columns.Add("code", GetType(String))
+        acc_table.Columns.Add("name", GetType(String))
+        ComboBox4.DisplayMember = "name"
+        ComboBox4.ValueMember = "code"
+        ComboBox4.DataSource = acc_table
+        put_acc()
+        CZKEM1 = New zkemkeeper.CZKEM
+        ComboBox2.DisplayMember = "name"
+        ComboBox2.ValueMember = "code"
+        ComboBox2.DataSource = emp_table2
+    End Sub
+
+    ''' <summary>The shifts of the employee chosen in ComboBox2, for ComboBox3.</summary>
+    Sub put_prd()
+        Dim rs As New Recordset
+        prd_table.Clear()
+        rs.Open(CreateCommand("select p_code, p_name from period where emp_code = ? order by p_code", CDbl(Val(ComboBox2.SelectedValue))))
+        Do While Not rs.EOF
+            prd_table.Rows.Add(rs.Fields("p_code").Value, rs.Fields("p_name").Value)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Sub
+
+    ''' <summary>The accounting periods (calc_period), for ComboBox4.</summary>
+    Sub put_acc()
+        Dim rs As New Recordset
+        acc_table.Clear()
+        rs.Open("select calc_period_id, calc_period_name from calc_period order by calc_period_id", db)
+        Do While Not rs.EOF
+            acc_table.Rows.Add(rs.Fields("calc_period_id").Value, rs.Fields("calc_period_name").Value)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Sub
+
+    ''' <summary>
     ''' Loads the selected employee's punches for the chosen dates into task_table, labels each one,
     ''' flags unmatched check-ins and check-outs in CHECKINOUT.repeat, then colours the grid rows by
     ''' status.

@@ -511,7 +511,10 @@ Namespace Global.ADODB
                         j += 1
                     End While
                     j = Math.Min(j, sql.Length - 1)
-                    sb.Append(sql, i, j - i + 1)
+                    ' SQL Server reads a time alone as that time on 1900-01-01; PostgreSQL refuses it.
+                    Dim literal = sql.Substring(i, j - i + 1)
+                    If Regex.IsMatch(literal, "^'\d{1,2}:\d{2}:\d{2}( [AP]M)?'$") Then literal = "'1900-01-01 " & literal.Substring(1)
+                    sb.Append(literal)
                     i = j + 1
                 Else
                     part.Append(sql(i))

@@ -17,12 +17,19 @@ Public Module Dialogs
         Shown.Clear()
         Answers.Clear()
         actions.Clear()
+        files.Clear()
     End Sub
 
     ''' <summary>Runs the action on the next form of type T that opens (a modal dialog).</summary>
     Public Sub OnOpen(Of T As Form)(ByVal action As Action(Of T))
         actions.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) action(DirectCast(f, T))))
     End Sub
+
+    ''' <summary>Answers the next file dialog of the dialog d with the file path.</summary>
+    Public Sub OnFile(ByVal d As FileDialog, ByVal path As String)
+        files.Add(New KeyValuePair(Of FileDialog, String)(d, path))
+    End Sub
+    Private ReadOnly files As New List(Of KeyValuePair(Of FileDialog, String))
 
     Private Sub Tick(sender As Object, e As EventArgs) Handles timer.Tick
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
@@ -34,6 +41,14 @@ Public Module Dialogs
                 Dim buttons = CType(f.GetType().GetField("msgbox_buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), MessageBoxButtons)
                 If buttons = MessageBoxButtons.OK Then answer = DialogResult.OK
                 f.DialogResult = answer
+                Return
+            End If
+            If f.GetType().Name = "DialogForm" AndAlso files.Count > 0 Then
+                ' Types the path into the dialog's file name box and clicks its Open button.
+                Dim d = files(0).Key, flags = BindingFlags.Instance Or BindingFlags.NonPublic
+                DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(d), ComboBox).Text = files(0).Value
+                files.RemoveAt(0)
+                DirectCast(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(d), Button).PerformClick()
                 Return
             End If
             Dim i = actions.FindIndex(Function(a) a.Key Is f.GetType())
