@@ -295,7 +295,7 @@ Partial Public Class export
         End If
         a = MsgBox("هل تريد استكمال الفترات بالفترة المحددة ؟", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2)
         If a = MsgBoxResult.Yes Then
-            For i = 1 To DG1.Rows.Count - 1
+            For i = 0 To DG1.Rows.Count - 1
                 If DG1.Rows(i).Cells(7).Value = True Then
                     rs.Open(CreateCommand("select * from CHECKINOUT where CHECKTIME = ? and userid = ?", DG1.Rows(i).Cells(14).Value, Val(ComboBox2.SelectedValue)), , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
                     ' The period chosen in ComboBox3 overwrites p_code on each checked record.

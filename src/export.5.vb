@@ -106,7 +106,7 @@ Partial Public Class export
 
 
             rs.Open(" select * from checkinout where userid = " & Val(ComboBox2.SelectedValue) & _
-              " and (checktime >='" & D3.Value.Date & "' and checktime<='" & DateAdd(DateInterval.Day, 1, D3.Value.Date) & "')" & _
+              " and (checktime >='" & D3.Value.Date & "' and checktime<='" & DateAdd(DateInterval.Day, 1, D4.Value.Date) & "')" & _
               "  And isnull(repeat,0) <> 10 and (checktype = 'I' Or checktype = 'O') " & _
               " order by checktime", db)
 
@@ -134,7 +134,7 @@ Partial Public Class export
                     If fg = 1 Then
 
                         Dim diffmin As Long
-                        diffmin = DateDiff(DateInterval.Minute, CDate(rs.Fields("CHECKTIME").Value), checktime)
+                        diffmin = DateDiff(DateInterval.Minute, checktime, CDate(rs.Fields("CHECKTIME").Value))
                         sum_hourt = sum_hourt + diffmin / 60
                         sum_hourc = sum_hourc + cout_period
 

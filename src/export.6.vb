@@ -6,9 +6,8 @@ Partial Public Class export
     Friend WithEvents od As System.Windows.Forms.OpenFileDialog
 
     Private Sub Button11_Click(sender As System.Object, e As System.EventArgs)
-        ' A count of 1 means the grid holds only its new-row placeholder, so there is nothing to
-        ' print.
-        If DG1.RowCount = 1 Then Exit Sub
+        ' An empty grid has nothing to print.
+        If DG1.RowCount = 0 Then Exit Sub
         ' Clears this user's earlier print rows so the printout shows only this run.
         db.Execute("delete from [print] WHERE [user_] ='" & xuser_code & "'")
         dim rs As New ADODB.Recordset
@@ -71,7 +70,7 @@ Partial Public Class export
 
 
         rs.Open("select * from [print]where [user_] = " & xuser_code, db, 2, 3)
-        For i As Integer = 1 To DG1.RowCount - 1
+        For i As Integer = 0 To DG1.RowCount - 1
             rs.AddNew()
             rs.Fields("f1").Value = Format(DG1.Rows(i).Cells(2).Value, "yyyy/MM/dd")
             ' A blank time cell leaves f2 or f3 unset.

@@ -28,6 +28,9 @@ Partial Public Class export
         For Each c In New String() {"الكود", "الاسم", "التاريخ", "حضور", "انصراف", "ملاحظات", "الفترة", "تحديد", "فترة الحساب", "كود فترة الحساب", "فترة", "النوع", "-", "تكرار", "الوقت", "الحالة"}
             task_table.Columns.Add(c, GetType(Object))
         Next
+        For Each i In {2, 3, 4, 14}
+            task_table.Columns(i).DataType = GetType(DateTime)
+        Next
         task_table.Columns(7).DataType = GetType(Boolean)
         task_table.Columns(10).DataType = GetType(Boolean)
         DG1.DataSource = task_table

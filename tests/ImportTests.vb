@@ -82,4 +82,151 @@ Public Class ImportTests
         Check.Lines({"3|2026-03-05 08:00|I|30|1", "3|2026-03-05 16:00|O|30|1", "3|2026-03-05 20:00|R|31|NULL", "3|2026-03-06 08:00|B|30|1"}, Rows("select userid, checktime, checktype, p_code, sensorid from checkinout where userid = 3 order by checktime, p_code"))
         Check.Equal(0, Rows("select * from checkinout where userid = 2").Count, "the devices were not read")
     End Sub
+    Private Shared Function Review() As export
+        Employees()
+        For Each p In {"1,2026/03/02 08:05,I,10", "1,2026/03/02 16:02,O,10", "1,2026/03/03 08:00,I,10", "1,2026/03/03 09:00,I,10", "1,2026/03/04 08:00,R,10",
+                       "2,2026/03/02 09:00,I,0", "2,2026/03/02 13:30,O,0", "2,2026/03/03 09:00,I,0", "2,2026/03/03 12:00,O,0"}
+            Dim v = p.Split(","c)
+            db.Execute("insert into checkinout (userid, checktime, checktype, p_code) values (" & v(0) & ", '" & v(1) & "', '" & v(2) & "', " & v(3) & ")")
+        Next
+        Dim f = Forms.export
+        f.Show()
+        f.D4.Value = New Date(2026, 3, 4)
+        f.D3.Value = New Date(2026, 3, 2)
+        f.ComboBox2.SelectedValue = "1"
+        Dialogs.Pump()
+        Return f
+    End Function
+
+    Private Shared Function Grid(ByVal f As export) As List(Of String)
+        Dim l As New List(Of String)
+        For Each r As DataGridViewRow In f.DG1.Rows
+            l.Add(Format(r.Cells(2).Value, "MM-dd HH:mm") & "|" & r.Cells(5).Value.ToString & "|" & r.Cells(6).Value.ToString & "|" & r.DefaultCellStyle.BackColor.Name)
+        Next
+        Return l
+    End Function
+
+    <Test>
+    Public Shared Sub Review_shows_statuses_and_flags_a_check_in_without_check_out()
+        Dim f = Review()
+        Check.Lines({"03-02 08:05||صباحي|0", "03-02 16:02||صباحي|0", "03-03 08:00|حضور بدون انصراف|صباحي|Pink", "03-03 09:00||صباحي|0", "03-04 08:00|غير محدد|صباحي|Tomato"}, Grid(f))
+        Check.Lines({"2026-03-03 08:00"}, Rows("select checktime from checkinout where repeat = 10"))
+    End Sub
+
+    <Test>
+    Public Shared Sub Punch_added_edited_and_deleted()
+        Dim f = Review()
+        f.d5.Value = New Date(2026, 3, 4)
+        f.d6.Value = New Date(2026, 3, 4, 16, 0, 0)
+        f.RadioButton4.Checked = True
+        Press(f.Button3)
+        Check.Lines({"2026-03-04 16:00|O|10"}, Rows("select checktime, checktype, p_code from checkinout where userid = 1 and checktime = '2026/03/04 16:00'"))
+        Press(f.Button3)
+        Check.Equal("هذا التوقيت مسجل من قبل", Dialogs.Shown.Last())
+
+        f.DG1.CurrentCell = f.DG1.Rows(1).Cells(1)
+        Check.Equal(New Date(2026, 3, 2), f.d5.Value.Date, "the row's date")
+        Check.True(f.RadioButton4.Checked, "the row is a check-out")
+        f.d6.Value = New Date(2026, 3, 2, 16, 30, 0)
+        Press(f.Button4)
+        Check.Lines({"2026-03-02 08:05|I", "2026-03-02 16:30|O"}, Rows("select checktime, checktype from checkinout where userid = 1 and checktime < '2026/03/03' order by checktime"))
+
+        f.DG1.CurrentCell = f.DG1.Rows(0).Cells(1)
+        Dialogs.Answers.Enqueue(DialogResult.No)
+        Press(f.Button2)
+        Check.Equal(2, Rows("select * from checkinout where userid = 1 and checktime < '2026/03/03'").Count, "No keeps it")
+        f.DG1.CurrentCell = f.DG1.Rows(0).Cells(1)
+        Press(f.Button2)
+        Check.Lines({"2026-03-02 16:30|O"}, Rows("select checktime, checktype from checkinout where userid = 1 and checktime < '2026/03/03'"))
+
+        f.DG1.Rows(0).Cells(7).Value = True
+        f.DG1.Rows(1).Cells(7).Value = True
+        Press(f.Button5)
+        Check.Equal(0, Rows("select * from checkinout where userid = 1 and checktime < '2026/03/03 08:30'").Count, "the ticked rows deleted")
+    End Sub
+
+    <Test>
+    Public Shared Sub Day_off_for_all_and_its_undo()
+        Dim f = Review()
+        f.d7.Value = New Date(2026, 3, 5)
+        Press(f.Button6)
+        Check.Lines({"1|A", "2|A"}, Rows("select userid, checktype from checkinout where checktime = '2026/03/05' order by userid"))
+        Press(f.Button16)
+        Check.Lines({"1|R", "2|R"}, Rows("select userid, checktype from checkinout where checktime = '2026/03/05' order by userid"))
+    End Sub
+
+    <Test>
+    Public Shared Sub Fill_shift_on_ticked_rows_and_match_shifts_again()
+        Dim f = Review()
+        db.Execute("insert into period (emp_code, p_code, p_name, p_from, p_to) values (1, 12, 'مسائي', '1900/01/01 20:00', '1900/01/01 04:00')")
+        f.ComboBox2.SelectedValue = "2" : f.ComboBox2.SelectedValue = "1"
+        Dialogs.Pump()
+        f.DG1.Rows(0).Cells(7).Value = True
+        f.DG1.Rows(4).Cells(7).Value = True
+        f.ComboBox3.SelectedValue = "12"
+        Press(f.Button8)
+        Check.Lines({"2026-03-02 08:05|12", "2026-03-02 16:02|10", "2026-03-04 08:00|12"}, Rows("select checktime, p_code from checkinout where userid = 1 and (checktime < '2026/03/03' or checktype = 'R') order by checktime"))
+        Press(f.Button7)
+        Check.Lines({"2026-03-02 08:05|10", "2026-03-02 16:02|10", "2026-03-04 08:00|10"}, Rows("select checktime, p_code from checkinout where userid = 1 and (checktime < '2026/03/03' or checktype = 'R') order by checktime"))
+    End Sub
+
+    <Test>
+    Public Shared Sub Accounting_period_added_and_saved_onto_ticked_days()
+        Dim f = Review()
+        Press(f.Button14)
+        Press(f.Button9)
+        Check.Equal("أختار فترة الحساب أولاً", Dialogs.Shown.Last())
+        Dialogs.OnOpen(Of prd_add)(Sub(d)
+                                       Press(d.Button1)
+                                       d.TextBox1.Text = "مارس"
+                                       Press(d.Button1)
+                                   End Sub)
+        Press(f.Button10)
+        Check.Equal("يجب كتابة اسم فترة الحساب", Dialogs.Shown(Dialogs.Shown.Count - 1))
+        Check.Lines({"1|مارس"}, Rows("select calc_period_id, calc_period_name from calc_period"))
+        Check.Equal("مارس", f.ComboBox4.Text)
+        Dialogs.OnOpen(Of prd_add)(Sub(d)
+                                       d.TextBox1.Text = "مارس"
+                                       Press(d.Button1)
+                                       Press(d.Button9)
+                                   End Sub)
+        Press(f.Button10)
+        Check.Equal("هذه الفترة موجوده من قبل", Dialogs.Shown.Last())
+        Check.Equal(1, Rows("select * from calc_period").Count)
+
+        Press(f.Button14)
+        f.DG1.Rows(4).Cells(10).Value = False
+        Press(f.Button9)
+        Check.Lines({"2026-03-02 08:05|1|0", "2026-03-02 16:02|1|1", "2026-03-03 08:00|1|0", "2026-03-03 09:00|1|0", "2026-03-04 08:00|NULL|NULL"}, Rows("select checktime, calc_p_id, note from checkinout where userid = 1 order by checktime"))
+        Check.Equal("مارس", f.DG1.Rows(0).Cells(8).Value)
+    End Sub
+
+    <Test>
+    Public Shared Sub Excel_and_print_of_an_hourly_employee()
+        Dim f = Review()
+        xuser_code = 3
+        f.ComboBox2.SelectedValue = "2"
+        Dialogs.Pump()
+        Dim file = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel_report", "report.xls")
+        Press(f.Button12)
+        Dim text = IO.File.ReadAllLines(file)
+        ' Two days of 4 basic hours; 4:30 + 3:00 worked.
+        Check.Lines({"[Report]", "1" & vbTab & "استيراد البيانات",
+                     "3" & vbTab & "الكود" & vbTab & "الاسم" & vbTab & "التاريخ" & vbTab & "حضور" & vbTab & "انصراف" & vbTab & "ملاحظات" & vbTab & "اسم الفترة" & vbTab & "فترة الحساب"},
+                    text.Take(3).ToList())
+        Check.Equal(4, text.Skip(3).TakeWhile(Function(l) l.StartsWith("4") Or l.StartsWith("5") Or l.StartsWith("6") Or l.StartsWith("7")).Count(), "a line a punch")
+        Check.Lines({"8" & vbTab & "اجمالي عدد الساعات العمل  الاساسيه خلال الفترة :" & vbTab & "8",
+                     "9" & vbTab & "اجمالي عدد الساعات المحققة خلال الفترة   :" & vbTab & "7:30"}, text.Skip(7).Take(2).ToList())
+        Check.True(text.Contains("10" & vbTab & "اجمالي عدد الساعات الغير محققة خلال الفترة :" & vbTab & "0:30"), "the hours short")
+
+        Dim report As String = Nothing
+        Dialogs.OnOpen(Of frm_prn)(Sub(p)
+                                       report = p.CrystalReportViewer1.ReportText
+                                       p.Close()
+                                   End Sub)
+        Press(f.Button11)
+        Check.Lines({"2026/03/02|09:00 AM|NULL||ساعات عمل|", "2026/03/02|NULL|01:30 PM||ساعات عمل|", "2026/03/03|09:00 AM|NULL||ساعات عمل|", "2026/03/03|NULL|12:00 PM||ساعات عمل|"}, Rows("select f1, f2, f3, f4, f5, f6 from print where user_ = 3"))
+        ' 8 basic hours, 7.5 worked: the report shows the half hour short.
+        Check.True(report.StartsWith("emp_rep.rpt") AndAlso report.Contains("text13: 8") AndAlso report.Contains("text14: -0.5") AndAlso report.Contains("text7: اجمالي عدد الساعات الغير محققة"), "the report's totals: " & report)
+    End Sub
 End Class
