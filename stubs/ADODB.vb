@@ -534,7 +534,7 @@ Namespace Global.ADODB
                                          s = Regex.Replace(s, "\bisnull\s*\(", "coalesce(", RegexOptions.IgnoreCase)
                                          s = Regex.Replace(s, "\bconvert\s*\(\s*n?varchar\s*(\(\s*\d+\s*\))?\s*,\s*([^,()]+?)\s*,\s*111\s*\)", "to_char($2, 'YYYY/MM/DD')", RegexOptions.IgnoreCase)
                                          s = Regex.Replace(s, "\bconvert\s*\(\s*date\s*,\s*([^()]+?)\s*\)", "cast($1 as date)", RegexOptions.IgnoreCase)
-                                         s = Regex.Replace(s, "(?<=[\s=<>(,]\d+(\.\d+)?)(and|or|order)\b", " $1", RegexOptions.IgnoreCase)
+                                         s = Regex.Replace(s, "(?<=[\s=<>(,]\d+(?:\.\d+)?)(and|or|order)\b", " $1", RegexOptions.IgnoreCase)
                                          s = Regex.Replace(s, "\?", Function(m)
                                                                         n += 1
                                                                         Return "@p" & n

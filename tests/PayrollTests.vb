@@ -1,0 +1,63 @@
+' Jobs 18 to 20: payroll of an accounting period (calc_sale), the hours report (hor_rep) and the
+' report window (frm_prn).
+Public Class PayrollTests
+    ' Employee 1 is paid by the day: 3000 a 30-day month, 8 hours a day (12.50 an hour), shift
+    ' 08:00-16:00, insurance 50. Employee 2 is paid 20 an hour, 4 basic hours a pair.
+    Private Shared Sub Period()
+        db.Execute("update basic set sub_fact = 1, ext_fact = 1.5, fn_p = 1, oabs = 0.5, uabs = 1, com_allow_a = 0, dep_allow_b = 0, dep_allow_a = 0")
+        db.Execute("insert into emp_data (em_code, em_name, em_salary, hour, period, hpday, dcount, allowp_h, vac_day, vac_day2, vac_day3, lat_fact, ins_val) values (1, 'أحمد', 3000, 0, 0, '1900/01/01 08:00', 30, 0, '0', '0', '0', 2, 50)")
+        db.Execute("insert into period (emp_code, p_code, p_name, p_from, p_to) values (1, 10, 'صباحي', '1900/01/01 08:00', '1900/01/01 16:00')")
+        db.Execute("insert into emp_data (em_code, em_name, em_salary, hour, period, hpday, dcount, vac_day, vac_day2, vac_day3, ins_val) values (2, 'سمير', 20, 1, 4, '1900/01/01 08:00', 30, '0', '0', '0', 0)")
+        db.Execute("insert into calc_period (calc_period_id, calc_period_name) values (1, 'مارس'), (2, 'ابريل')")
+        For Each p In {"1,2026/03/01 08:00,I", "1,2026/03/01 16:00,O", "1,2026/03/02 08:30,I", "1,2026/03/02 17:00,O", "1,2026/03/03 08:00,X", "1,2026/03/04 08:00,B", "1,2026/03/05 08:00,R",
+                       "2,2026/03/01 09:00,I", "2,2026/03/01 13:30,O", "2,2026/03/02 09:00,I", "2,2026/03/02 12:00,O"}
+            Dim v = p.Split(","c)
+            db.Execute("insert into checkinout (userid, checktime, checktype, p_code, calc_p_id) values (" & v(0) & ", '" & v(1) & "', '" & v(2) & "', " & If(v(0) = "1", 10, 0) & ", 1)")
+        Next
+        db.Execute("insert into sub_ext (em_code, date, aml, type, type1, rec_no) values (1, '2026/03/02', 25, 2, 1, 1), (1, '2026/03/03', 100, 2, 2, 1), (2, '2026/03/02', 10, 2, 2, 2)")
+        db.Execute("insert into loan_d (emp_code, lo_code, p_date, aml) values (2, 1, '2026/03/02', 30)")
+    End Sub
+
+    Private Shared Function Compute(ByVal period As String) As calc_sale
+        Dim f = Forms.calc_sale
+        If Not f.Visible Then f.Show()
+        f.ComboBox2.SelectedValue = period
+        Press(f.Button1)
+        Return f
+    End Function
+
+    Private Shared Function GridRow(ByVal f As calc_sale, ByVal i As Integer) As String
+        Return String.Join("|", Enumerable.Range(0, 16).Select(Function(c) Convert.ToString(f.DG1.Rows(i).Cells(c).Value)))
+    End Function
+
+    <Test>
+    Public Shared Sub Payroll_of_a_small_period_worked_out_by_hand()
+        Period()
+        Dim f = Compute("1")
+        ' Daily: 5 days (1st to 5th) of 100 = 500; 1 hour over x 1.5 x 12.50 = 18.75; half an hour
+        ' late x 12.50 = 6.25; a shift each unspecified (100), with leave (x 0.5 = 50) and without
+        ' (100); incentive 100, deduction 25, insurance 50: net 287.50.
+        Check.Lines({"1|500|5|1|18.75|0.5|6.25|8|100|8|50|8|100|25|100|50|287.5"}, Rows("select emp_id, tot_sal_cp, tot_sal_d, tot_over, tot_over_v, tot_late, tot_late_v, tot_repeat, tot_repeat_v, tot_with, tot_with_v, tot_without, tot_without_v, sub, extra, ins_val, net_sal from sal_tbl where emp_id = 1"))
+        ' Hourly: 4:30 + 3:00 = 7.5 hours x 20 = 150, incentive 10, instalment 30: net 130.
+        Check.Lines({"2|7.5|150|10|0|30|130"}, Rows("select emp_id, tot_hr, tot_hr_v, extra, sub, tot_loan, net_sal from sal_tbl where emp_id = 2"))
+        Check.Equal("1|أحمد|3000.00|18.75|100.00|618.75 عن 5 يوم|6.25|100.00|50.00|100.00|25.00|0.00||281.25|50|287.5", GridRow(f, 0))
+        Check.Equal("2|سمير|20.00 في الساعة |0.00|10.00|160.00||0.00|0.00|0.00|0.00|0.00|30|30.00|0|130", GridRow(f, 1))
+        Check.Equal("|||18.75|110|0|6.25|100|50|100|25|0|30|311.25|50|417.5", GridRow(f, 2), "the totals row")
+    End Sub
+
+    <Test>
+    Public Shared Sub Recompute_answered_No_keeps_the_rows_and_an_empty_period_writes_nothing()
+        Period()
+        Dim f = Compute("1")
+        db.Execute("delete from checkinout where checktype = 'X'")
+        Dialogs.Answers.Enqueue(DialogResult.No)
+        Press(f.Button1)
+        Check.Equal("تم حساب المرتبات لهذه الفترة هل تريد اعادة الحساب ؟", Dialogs.Shown.Last())
+        Check.Lines({"287.5"}, Rows("select net_sal from sal_tbl where emp_id = 1"))
+        Press(f.Button1)
+        Check.Lines({"387.5"}, Rows("select net_sal from sal_tbl where emp_id = 1"))
+        Compute("2")
+        Check.Equal("لم يتم تسجيل بيانات لهذه الفترة المحاسبية", Dialogs.Shown.Last())
+        Check.Equal(0, Rows("select * from sal_tbl where calc_p_id = 2").Count)
+    End Sub
+End Class
