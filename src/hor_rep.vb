@@ -318,7 +318,7 @@ Public Class hor_rep
         While Not xrs.EOF
             ' Setting SelectedValue raises SelectedIndexChanged, which already runs calc_hr, so
             ' each employee is computed twice. After the loop the grid shows the last employee.
-            ComboBox1.SelectedValue = xrs.Fields("em_code").Value
+            ComboBox1.SelectedValue = CStr(xrs.Fields("em_code").Value)
             calc_hr()
 
             oSheet = oBook.Sheets.Add()

@@ -60,4 +60,77 @@ Public Class PayrollTests
         Check.Equal("لم يتم تسجيل بيانات لهذه الفترة المحاسبية", Dialogs.Shown.Last())
         Check.Equal(0, Rows("select * from sal_tbl where calc_p_id = 2").Count)
     End Sub
+    Private Shared Function Report(ByVal press As Control) As String
+        Dim text As String = Nothing
+        Dialogs.OnOpen(Of frm_prn)(Sub(p)
+                                       text = p.CrystalReportViewer1.ReportText
+                                       p.Close()
+                                   End Sub)
+        Act.Press(press)
+        Return text
+    End Function
+
+    <Test>
+    Public Shared Sub Lateness_report_payroll_print_payslips_and_Excel()
+        Period()
+        xuser_code = 4
+        xst_name = "شركة النور"
+        Dim f = Compute("1")
+        f.DG1.Rows(0).Cells(20).Value = True
+        Dim text = Report(f.Button2)
+        Check.Lines({"2026/03/01|08:00 AM|00:00|صباحي", "2026/03/02|08:30 AM|00:30|صباحي"}, Rows("select to_char(date, 'YYYY/MM/DD'), in_h, lat_p, per_n from lat_rep order by date"))
+        Check.True(text.StartsWith("rep_1.rpt") AndAlso text.Contains("اسم العامل : أحمد"), "the lateness report: " & text)
+
+        text = Report(f.Button4)
+        Check.Equal(3, Rows("select * from print where user_ = 4").Count, "a row a grid line, totals included")
+        Check.Lines({"1|أحمد|3000.00|18.75|100.00|618.75 عن 5 يوم|281.25|287.5|50"}, Rows("select f1, f2, f3, f4, f5, f6, f12, f13, f14 from print where user_ = 4 and f1 = '1'"))
+        Check.True(text.StartsWith("rep_2.rpt") AndAlso text.Contains("text16: تقرير المرتبات عن الفترة المحاسبيه : مارس") AndAlso text.Contains("text17: شركة النور") AndAlso text.Contains("xuser = 4"), "the payroll report: " & text)
+
+        f.DG1.Rows(1).Cells(20).Value = True
+        text = Report(f.Button5)
+        Dim slips = Rows("select f1, r, f2, f3 from print where user_ = 4 order by f1, r")
+        Check.Equal(13, slips.Where(Function(l) l.StartsWith("أحمد|")).Count(), "the daily-paid payslip's lines")
+        Check.Equal(15, slips.Where(Function(l) l.StartsWith("سمير|")).Count(), "the hourly payslip's lines")
+        Check.True(slips.Contains("أحمد|15|287.5|الصافي") AndAlso slips.Contains("سمير|4|8|عدد الساعات الاساسيه") AndAlso slips.Contains("سمير|5|00:30|اجمالي عدد الساعات الغير محققة"), "the payslips: " & String.Join(" / ", slips))
+        Check.True(text.StartsWith("prn_3N.rpt"), "the payslips report: " & text)
+
+        Press(f.Button3)
+        Dim sheet = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel_report", "مرتبات مارس.xlsx"))
+        Check.Equal("[مرتبات مارس]", sheet(0))
+        Check.Equal("3" & vbTab & "كود" & vbTab & "اسم الموظف", String.Join(vbTab, sheet(2).Split(CChar(vbTab)).Take(3)))
+        Check.Equal("4" & vbTab & "1" & vbTab & "أحمد" & vbTab & "3000.00" & vbTab & "18.75", String.Join(vbTab, sheet(3).Split(CChar(vbTab)).Take(5)))
+        ' Grid columns 0 to 13 are written, so the last is the total deducted.
+        Check.Equal("281.25", sheet(3).Split(CChar(vbTab))(14))
+        Check.Equal("311.25", sheet(5).Split(CChar(vbTab))(14), "the totals row")
+    End Sub
+
+    <Test>
+    Public Shared Sub Hours_report_of_an_hourly_employee_printed_and_exported()
+        Period()
+        xuser_code = 5
+        Dim f = Forms.hor_rep
+        f.Show()
+        f.ComboBox1.SelectedValue = "2"
+        f.D4.Value = New Date(2026, 3, 3)
+        f.D3.Value = New Date(2026, 3, 1)
+        Dialogs.Pump()
+        Dim grid = f.DG1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", Enumerable.Range(0, 4).Select(Function(c) Convert.ToString(r.Cells(c).Value)))).ToList()
+        Check.Lines({"2026/03/01|04:30|00:30|", "2026/03/02|03:00||01:00"}, grid)
+        Check.Equal("07:30", f.Label7.Text)
+        Dim text = Report(f.Button1)
+        Check.Lines({"2026/03/01|04:30|00:30|", "2026/03/02|03:00||01:00"}, Rows("select f1, f2, f3, f4 from print where user_ = 5 order by f1"))
+        Check.True(text.StartsWith("hr_rep.rpt"), "the hours report: " & text)
+
+        Dim file = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel_report", "hour_report.xls")
+        Press(f.Button2)
+        Dim sheet = IO.File.ReadAllLines(file)
+        Check.Equal("[hour report]", sheet(0))
+        Check.True(sheet.Contains("2" & vbTab & "اسم العامل سمير"), "the employee's name")
+        Check.True(sheet.Any(Function(l) l.EndsWith(vbTab & "2026/03/01" & vbTab & "04:30" & vbTab & "00:30" & vbTab & vbTab)), "the first day: " & String.Join(" / ", sheet))
+        Check.True(sheet.Any(Function(l) l.EndsWith(vbTab & "الاجمالي" & vbTab & "07:30")), "the total")
+        Press(f.Button3)
+        sheet = IO.File.ReadAllLines(file)
+        Check.True(sheet.Contains("[أحمد]") AndAlso sheet.Contains("[سمير]"), "a sheet an employee: " & String.Join(" / ", sheet))
+        Check.Equal(1, sheet.Where(Function(l) l.EndsWith(vbTab & "الاجمالي" & vbTab & "07:30")).Count(), "the hourly employee's total")
+    End Sub
 End Class
