@@ -133,4 +133,21 @@ Public Class PayrollTests
         Check.True(sheet.Contains("[أحمد]") AndAlso sheet.Contains("[سمير]"), "a sheet an employee: " & String.Join(" / ", sheet))
         Check.Equal(1, sheet.Where(Function(l) l.EndsWith(vbTab & "الاجمالي" & vbTab & "07:30")).Count(), "the hourly employee's total")
     End Sub
+    <Test>
+    Public Shared Sub Settings_change_the_payroll_as_the_code_says()
+        Period()
+        db.Execute("insert into checkinout (userid, checktime, checktype, p_code, calc_p_id) values (2, '2026/03/03 08:00', 'A', 0, 1)")
+        Dim f = Compute("1")
+        ' setting | the employee's figure it changes | expected
+        For Each c In {"lat_way = 1|tot_late, tot_late_v from sal_tbl where emp_id = 1|4|50",
+                       "wrk_fact = 1|tot_late, tot_late_v from sal_tbl where emp_id = 1|0.5|12.5",
+                       "fri_pay = 1, abs_cnt = 1|tot_hr, net_sal from sal_tbl where emp_id = 2|15.5|290",
+                       "fri_pay = 1, abs_cnt = 0|tot_hr, net_sal from sal_tbl where emp_id = 2|7.5|130"}
+            Dim p = c.Split("|"c)
+            db.Execute("update basic set lat_way = 0, wrk_fact = 0, fri_pay = 0, abs_cnt = 0")
+            db.Execute("update basic set " & p(0))
+            Press(f.Button1)
+            Check.Lines({p(2) & "|" & p(3)}, Rows("select " & p(1)))
+        Next
+    End Sub
 End Class
