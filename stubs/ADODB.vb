@@ -274,7 +274,6 @@ Namespace Global.ADODB
         Private sql As String
         Private isOpen As Boolean
         Private dirty As Boolean
-        Private adding As Boolean
         Public ReadOnly Fields As Fields
 
         Public Sub New()
@@ -347,7 +346,6 @@ Namespace Global.ADODB
             End Using
             pos = 0
             dirty = False
-            adding = False
             isOpen = True
         End Sub
 
@@ -391,7 +389,6 @@ Namespace Global.ADODB
             rows.Add(row)
             originals.Add(Nothing)
             pos = rows.Count - 1
-            adding = True
             dirty = True
         End Sub
 
@@ -434,7 +431,6 @@ Namespace Global.ADODB
             End Using
             originals(pos) = CType(row.Clone(), Object())
             dirty = False
-            adding = False
         End Sub
 
         Private Sub Leave()
