@@ -47,11 +47,9 @@ Public Class in_out3
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim rs As New Recordset
         Dim rsr As Recordset
-        Dim rsx As Recordset
-        Dim dy1, dy5 As Date
         Dim i1, i5, i6, i4 As Integer
-        Dim t1, t4, t5, t6 As Date
-        Dim i2, i3, i, x As Integer
+        Dim t1 As Date
+        Dim x As Integer
         If TextBox1.Text = "" Then
             MsgBox("يجب اختيار عامل")
             TextBox1.Focus()
