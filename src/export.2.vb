@@ -298,30 +298,30 @@ Partial Public Class export
             ' An employee with no period rows gets p_code 0.
             rsl.Open("select * from period where emp_code = " & rsr.Fields("USERID").Value, db, -1, -1)
             If rsl.RecordCount <> 0 Then
-                ' The window is read from the first period row before the loop, and every row of
-                ' this employee is tested against it.
-                time1 = rsl.Fields("p_from").Value
-                time2 = rsl.Fields("p_to").Value
-                ' Both ends move to 1900-01-01 so only the time of day is compared.
-                time1 = New DateTime(1900, 1, 1, time1.Hour, time1.Minute, time1.Second)
-                time2 = New DateTime(1900, 1, 1, time2.Hour, time2.Minute, time2.Second)
-                ' The window is widened by the allowances. For example, 08:00–16:00 with comp 1
-                ' and dep 2 becomes 07:00–18:00.
-                time1 = DateAdd(DateInterval.Minute, -comp_allow_b, time1)
-                time2 = DateAdd(DateInterval.Minute, dep_allow_a, time2)
                 For jj = 1 To rsl.RecordCount
+                    ' Each period row is tested against its own window.
+                    time1 = rsl.Fields("p_from").Value
+                    time2 = rsl.Fields("p_to").Value
+                    ' Both ends move to 1900-01-01 so only the time of day is compared.
+                    time1 = New DateTime(1900, 1, 1, time1.Hour, time1.Minute, time1.Second)
+                    time2 = New DateTime(1900, 1, 1, time2.Hour, time2.Minute, time2.Second)
+                    ' The window is widened by the allowances. For example, 08:00–16:00 with comp 1
+                    ' and dep 2 becomes 07:00–18:00.
+                    time1 = DateAdd(DateInterval.Minute, -comp_allow_b, time1)
+                    time2 = DateAdd(DateInterval.Minute, dep_allow_a, time2)
                     t1 = rsr.Fields("CHECKTIME").Value
                     t2 = New DateTime(1900, 1, 2, t1.Hour, t1.Minute, t1.Second)
                     ' An end before the start means the shift crosses midnight, for example
                     ' 22:00–06:00.
                     If time2 < time1 Then
-                        If t1.Minute / 60 >= 12 Then
-                            t3 = DateAdd(DateInterval.Minute, -dep_allow_a, New DateTime(1900, 1, 2, t1.Hour, t1.Minute, t1.Second))
+                        ' A punch before the window's start hour lies after midnight, on the next day.
+                        If t1.Hour < time1.Hour Then
+                            t3 = New DateTime(1900, 1, 2, t1.Hour, t1.Minute, t1.Second)
                         Else
-                            t3 = DateAdd(DateInterval.Minute, -dep_allow_a, New DateTime(1900, 1, 1, t1.Hour, t1.Minute, t1.Second))
+                            t3 = New DateTime(1900, 1, 1, t1.Hour, t1.Minute, t1.Second)
                         End If
                     Else
-                        t3 = DateAdd(DateInterval.Minute, -dep_allow_a, New DateTime(1900, 1, 1, t1.Hour, t1.Minute, t1.Second))
+                        t3 = New DateTime(1900, 1, 1, t1.Hour, t1.Minute, t1.Second)
                     End If
                     t4 = New DateTime(1900, 1, 1, t1.Hour, t1.Minute, t1.Second)
                     If time2 < time1 Then
@@ -329,9 +329,9 @@ Partial Public Class export
                     Else
                         t5 = New DateTime(1900, 1, 1, time2.Hour, time2.Minute, time2.Second)
                     End If
-                    ' The first period whose widened window holds the punch wins. For a
-                    ' 07:00–18:00 window, a 08:15 punch matches and a 19:00 punch does not.
-                    If t2 >= time1 And t4 <= time2 Then
+                    ' The first period whose widened window (time1 to t5) holds the punch wins. For
+                    ' a 07:00–18:00 window, a 08:15 punch matches and a 19:00 punch does not.
+                    If t3 >= time1 And t3 <= t5 Then
                         p_code = rsl.Fields("p_code").Value
                         Exit For
                     End If

@@ -56,8 +56,6 @@ Partial Public Class export
         rsp.Open("select * from period where emp_code = " & Val(ComboBox2.SelectedValue), db)
         If rsp.RecordCount <> 0 Then
             ddd = New DateTime(1900, 1, 1)
-            v_from = CType(rsp.Fields("p_from").Value, Date)
-            v_to = CType(rsp.Fields("p_to").Value, Date)
             ' Both allowances are scaled by 60 and then added as minutes, so an allowance of 1
             ' widens the window by 60 minutes on that side.
             com = xcom_allow_b * 60
@@ -65,16 +63,18 @@ Partial Public Class export
             ' The first period whose widened window contains the d6 time wins and stops the loop;
             ' p_code stays 0 when nothing matches.
             For ii = 1 To rsp.RecordCount
+                v_from = CType(rsp.Fields("p_from").Value, Date)
+                v_to = CType(rsp.Fields("p_to").Value, Date)
                 xc = DateAdd(DateInterval.Day, 1, ddd)
 
                 ' Only times of day are compared. They are projected onto fixed days: ddd is 1 Jan
                 ' 1900 and xc is 2 Jan 1900. The date parts of p_from and p_to are ignored.
                 ddd1 = New DateTime(xc.Year, xc.Month, xc.Day, d6.Value.Hour, d6.Value.Minute, d6.Value.Second)
-                dd1 = DateAdd(DateInterval.Minute, -dep, v_from)
+                dd1 = DateAdd(DateInterval.Minute, -com, v_from)
                 ddd2 = New DateTime(xc.Year, xc.Month, xc.Day, dd1.Hour, dd1.Minute, dd1.Second)
                 ddd5 = New DateTime(ddd.Year, ddd.Month, ddd.Day, dd1.Hour, dd1.Minute, dd1.Second)
                 ddd3 = New DateTime(ddd.Year, ddd.Month, ddd.Day, d6.Value.Hour, d6.Value.Minute, d6.Value.Second)
-                dd1 = DateAdd(DateInterval.Minute, com, v_to)
+                dd1 = DateAdd(DateInterval.Minute, dep, v_to)
                 ' When the end time is earlier than the start, the period crosses midnight, so its
                 ' end is placed on the second day.
                 If v_to < v_from Then
@@ -85,9 +85,9 @@ Partial Public Class export
                 xfrom = d6.Value.Hour + d6.Value.Minute / 60
                 ' Example: for period 08:00–16:00 with both allowances at 1, the window is
                 ' 07:00–17:00, and a 10:00 check matches. For 22:00–06:00 the window is 21:00 to
-                ' 07:00 next day, and a 23:00 check matches. A check at exactly 00:00 (xfrom = 0)
-                ' is tested against the start on the first day.
-                If ddd1 >= IIf(v_to < v_from, IIf(xfrom <> 0, ddd2, ddd5), ddd2) And ddd3 <= d4 Then
+                ' 07:00 next day, and a 23:00 check matches. A check after midnight, up to the end
+                ' on the next day, is tested against the start on the first day.
+                If ddd1 >= IIf(v_to < v_from, IIf(ddd1 > d4, ddd2, ddd5), ddd2) And ddd3 <= d4 Then
                     p_code = rsp.Fields("p_code").Value
                     Exit For
                 Else
@@ -191,18 +191,18 @@ Partial Public Class export
                 xc = DateAdd(DateInterval.Day, 1, ddd)
 
                 ddd1 = New DateTime(xc.Year, xc.Month, xc.Day, d6.Value.Hour, d6.Value.Minute, 0)
-                dd1 = DateAdd(DateInterval.Minute, -dep, v_from)
+                dd1 = DateAdd(DateInterval.Minute, -com, v_from)
                 ddd2 = New DateTime(xc.Year, xc.Month, xc.Day, dd1.Hour, dd1.Minute, 0)
                 ddd5 = New DateTime(ddd.Year, ddd.Month, ddd.Day, dd1.Hour, dd1.Minute, 0)
                 ddd3 = New DateTime(ddd.Year, ddd.Month, ddd.Day, d6.Value.Hour, d6.Value.Minute, 0)
-                dd1 = DateAdd(DateInterval.Minute, com, v_to)
+                dd1 = DateAdd(DateInterval.Minute, dep, v_to)
                 If v_to < v_from Then
                     ddd4 = New DateTime(xc.Year, xc.Month, xc.Day, dd1.Hour, dd1.Minute, 0)
                 Else
                     ddd4 = New DateTime(ddd.Year, ddd.Month, ddd.Day, dd1.Hour, dd1.Minute, 0)
                 End If
                 xfrom = d6.Value.Hour + d6.Value.Minute / 60
-                If ddd1 >= IIf(v_to < v_from, IIf(xfrom <> 0, ddd2, ddd5), ddd2) And ddd3 <= ddd4 Then
+                If ddd1 >= IIf(v_to < v_from, IIf(ddd1 > ddd4, ddd2, ddd5), ddd2) And ddd3 <= ddd4 Then
                     p_code = rsp.Fields("p_code").Value
                     Exit For
                 Else

@@ -293,17 +293,17 @@ Partial Public Class export
             Else
 
 
-                new_d1 = rs1.Fields("p_from").Value
-                new_d2 = rs1.Fields("p_to").Value
-
-                ' Moves the period times onto 1900-01-01 so that only the time of day is compared.
-                new_d1 = New Date(1900, 1, 1, new_d1.Hour, new_d1.Minute, new_d1.Second)
-                new_d2 = New Date(1900, 1, 1, new_d2.Hour, new_d2.Minute, new_d2.Second)
-
-                new_d1 = DateAdd(DateInterval.Minute, 0 - m1, new_d1)
-                new_d2 = DateAdd(DateInterval.Minute, g1, new_d2)
-
                 For i = 1 To rs1.RecordCount
+                    new_d1 = rs1.Fields("p_from").Value
+                    new_d2 = rs1.Fields("p_to").Value
+
+                    ' Moves the period times onto 1900-01-01 so that only the time of day is compared.
+                    new_d1 = New Date(1900, 1, 1, new_d1.Hour, new_d1.Minute, new_d1.Second)
+                    new_d2 = New Date(1900, 1, 1, new_d2.Hour, new_d2.Minute, new_d2.Second)
+
+                    new_d1 = DateAdd(DateInterval.Minute, 0 - m1, new_d1)
+                    new_d2 = DateAdd(DateInterval.Minute, g1, new_d2)
+
 
                     d = rs.Fields("CHECKTIME").Value
 
@@ -312,16 +312,17 @@ Partial Public Class export
                     ' An end before the start means the period crosses midnight.
                     If new_d2 < new_d1 Then
 
-                        If d.Minute / 60 >= 12 Then
+                        ' A punch before the window's start hour lies after midnight, on the next day.
+                        If d.Hour < new_d1.Hour Then
 
-                            d2 = DateAdd(DateInterval.Minute, 0 - g1, New Date(1900, 1, 2, d.Hour, d.Minute, d.Second))
+                            d2 = New Date(1900, 1, 2, d.Hour, d.Minute, d.Second)
                         Else
-                            d2 = DateAdd(DateInterval.Minute, 0 - g1, New Date(1900, 1, 1, d.Hour, d.Minute, d.Second))
+                            d2 = New Date(1900, 1, 1, d.Hour, d.Minute, d.Second)
                         End If
 
 
                     Else
-                        d2 = DateAdd(DateInterval.Minute, 0 - g1, New Date(1900, 1, 1, d.Hour, d.Minute, d.Second))
+                        d2 = New Date(1900, 1, 1, d.Hour, d.Minute, d.Second)
 
                     End If
 
@@ -334,9 +335,9 @@ Partial Public Class export
                         end_d2 = New Date(1900, 1, 1, new_d2.Hour, new_d2.Minute, new_d2.Second)
                     End If
 
-                    ' The first period whose widened window holds the punch, moved back g1
-                    ' minutes, supplies p_code. If no period matches, p_code stays 0.
-                    If d2 >= new_d1 And d2 <= new_d2 Then
+                    ' The first period whose widened window (new_d1 to end_d2) holds the punch
+                    ' supplies p_code. If no period matches, p_code stays 0.
+                    If d2 >= new_d1 And d2 <= end_d2 Then
                         sts = rs1.Fields("p_code").Value
                         GoTo exit_loop
                     End If

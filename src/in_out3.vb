@@ -105,33 +105,34 @@ Public Class in_out3
         If rsx.RecordCount = 0 Then
             x = 0
         Else
-
-            dy1 = rsx.Fields("p_from").Value
-            dy5 = rsx.Fields("p_to").Value
-            ' Moving both ends onto 1900-01-01 keeps only the time of day, so they compare with
-            ' t5, which is built on the same base date.
-            dy1 = New Date(1900, 1, 1, dy1.Hour, dy1.Minute, dy1.Second)
-            dy5 = New Date(1900, 1, 1, dy5.Hour, dy5.Minute, dy5.Second)
-
-
-            ' Widen the shift window by the allowances. For example, p_from 08:00 and p_to 16:00
-            ' with i2 = 30 and i3 = 60 give 07:30 to 17:00.
-            dy1 = DateAdd(DateInterval.Minute, -i2, dy1)
-            dy5 = DateAdd(DateInterval.Minute, i3, dy5)
-
             For i = 1 To rsx.RecordCount
+                ' Each row's own window.
+                dy1 = rsx.Fields("p_from").Value
+                dy5 = rsx.Fields("p_to").Value
+                ' Moving both ends onto 1900-01-01 keeps only the time of day, so they compare with
+                ' t5, which is built on the same base date.
+                dy1 = New Date(1900, 1, 1, dy1.Hour, dy1.Minute, dy1.Second)
+                dy5 = New Date(1900, 1, 1, dy5.Hour, dy5.Minute, dy5.Second)
+
+
+                ' Widen the shift window by the allowances. For example, p_from 08:00 and p_to 16:00
+                ' with i2 = 30 and i3 = 60 give 07:30 to 17:00.
+                dy1 = DateAdd(DateInterval.Minute, -i2, dy1)
+                dy5 = DateAdd(DateInterval.Minute, i3, dy5)
+
                 t4 = t1
                 t6 = New Date(1900, 1, 2, t4.Hour, t4.Minute, t4.Second)
                 If dy5 < dy1 Then   'عند الانتقال من اليوم الي اليوم
-                    If t4.Minute / 60 >= 12 Then
-                        t5 = DateAdd(DateInterval.Minute, -i3, New Date(1900, 1, 2, t4.Hour, t4.Minute, t4.Second))
+                    ' A punch before the window's start hour lies after midnight, on the next day.
+                    If t4.Hour < dy1.Hour Then
+                        t5 = New Date(1900, 1, 2, t4.Hour, t4.Minute, t4.Second)
                     Else
-                        t5 = DateAdd(DateInterval.Minute, -i3, New Date(1900, 1, 1, t4.Hour, t4.Minute, t4.Second))
+                        t5 = New Date(1900, 1, 1, t4.Hour, t4.Minute, t4.Second)
 
                     End If
 
                 Else  ' عند حدوث بصمات الحضور والانصراف في يوم واحد 
-                    t5 = DateAdd(DateInterval.Minute, -i3, New Date(1900, 1, 1, t4.Hour, t4.Minute, t4.Second))
+                    t5 = New Date(1900, 1, 1, t4.Hour, t4.Minute, t4.Second)
 
                 End If
 
@@ -142,9 +143,9 @@ Public Class in_out3
                     t4 = New Date(1900, 1, 1, dy5.Hour, dy5.Minute, dy5.Second)
                 End If
 
-                ' On the first pass where t5 lies inside the window, the current row's p_code is
-                ' kept and the loop stops. Otherwise x ends as 0.
-                If t5 >= dy1 And t5 <= dy5 Then
+                ' On the first pass where t5 lies inside the window (dy1 to t4), the current row's
+                ' p_code is kept and the loop stops. Otherwise x ends as 0.
+                If t5 >= dy1 And t5 <= t4 Then
                     x = rsx.Fields("p_code").Value
                     Exit For
                 Else

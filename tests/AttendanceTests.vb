@@ -21,24 +21,27 @@ Public Class AttendanceTests
         i.Show()
         Register(i, "1", 8, 5)
         Register(i, "1", 20, 30)
+        Register(i, "1", 18, 0)
         Register(i, "9", 8, 0)
         Check.Equal("كود الموظف غير صحيح", Dialogs.Shown.Last())
         Dim o = Forms.in_out2
         o.Show()
         Register(o, "1", 16, 10)
+        Register(o, "1", 4, 20)
         Dim a = Forms.absent
         a.Show()
         a.RadioButton2.Checked = True
         Register(a, "1", 8, 0)
-        ' The shift window is the first shift's (in_out3's rule), so the evening punch matches none.
-        Check.Lines({"1|X|2026-03-02 08:00|10", "1|I|2026-03-02 08:05|10", "1|O|2026-03-02 16:10|10", "1|I|2026-03-02 20:30|0"}, Rows("select tuserid, tchecktype, tchecktime, tpcode from tmpcheck order by tchecktime, tchecktype"))
-        Check.Equal(2, i.DG1.Rows.Count)
+        ' Each shift's own window, widened by the allowances: the evening shift (20:00-04:00)
+        ' holds 20:30 and, after midnight, 04:20; 18:00 falls in none.
+        Check.Lines({"1|O|2026-03-02 04:20|11", "1|X|2026-03-02 08:00|10", "1|I|2026-03-02 08:05|10", "1|O|2026-03-02 16:10|10", "1|I|2026-03-02 18:00|0", "1|I|2026-03-02 20:30|11"}, Rows("select tuserid, tchecktype, tchecktime, tpcode from tmpcheck order by tchecktime, tchecktype"))
+        Check.Equal(3, i.DG1.Rows.Count)
         Check.Equal("صباحي", i.DG1.Rows(0).Cells(3).Value)
-        Check.Equal(1, o.DG1.Rows.Count)
+        Check.Equal(2, o.DG1.Rows.Count)
         Check.Equal("X", a.DG1.Rows(0).Cells(4).Value)
-        i.DG1.Rows(1).Selected = True
+        i.DG1.Rows(2).Selected = True
         Press(i.Button2)
-        Check.Equal(3, Rows("select * from tmpcheck").Count)
+        Check.Equal(5, Rows("select * from tmpcheck").Count)
         Check.Equal(0, Rows("select * from tmpcheck where tchecktime = '2026/03/02 20:30'").Count)
     End Sub
 

@@ -11,7 +11,7 @@ Public Class ImportTests
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "employ-devices")
         IO.Directory.CreateDirectory(dir)
         Environment.SetEnvironmentVariable("EMPLOY_DEVICES", dir)
-        IO.File.WriteAllLines(IO.Path.Combine(dir, "127.0.0.1.txt"), {"1" & vbTab & "2026-03-02 08:05:00" & vbTab & "0", "1" & vbTab & "2026-03-02 16:02:00" & vbTab & "1"})
+        IO.File.WriteAllLines(IO.Path.Combine(dir, "127.0.0.1.txt"), {"1" & vbTab & "2026-03-02 08:05:00" & vbTab & "0", "1" & vbTab & "2026-03-02 16:02:00" & vbTab & "1", "3" & vbTab & "2026-03-02 18:00:00" & vbTab & "0", "3" & vbTab & "2026-03-02 20:10:00" & vbTab & "0", "3" & vbTab & "2026-03-03 04:05:00" & vbTab & "1"})
         IO.File.WriteAllLines(IO.Path.Combine(dir, "127.0.0.2.txt"), {"2" & vbTab & "2026-03-02 09:00:00" & vbTab & "0", "2" & vbTab & "2026-03-02 13:30:00" & vbTab & "1"})
         db.Execute("insert into DevicesP (dvtype, i_p1, i_p2, i_p3, i_p4, chkinvar, chkoutvar, xport) values (0, '1', '0', '0', '127', 'I', 'O', 4370)")
         db.Execute("insert into DevicesP (dvtype, i_p1, i_p2, i_p3, i_p4, chkinvar, chkoutvar, xport) values (1, '2', '0', '0', '127', 'I', 'O', 4370)")
@@ -31,12 +31,15 @@ Public Class ImportTests
     Public Shared Sub Import_from_both_device_types_matches_shifts_and_fills_days()
         Employees()
         Devices()
+        AttendanceTests.Employee(3, "منصور")
         Dim f = Import(New Date(2026, 3, 2), New Date(2026, 3, 4))
         ' Employee 1 works by shift (day off Tuesday): his missing Tuesday is a day off (A), his
         ' missing Wednesday unspecified (R), at his shift's start. Employee 2 is paid by the hour.
         Check.Lines({"1|2026-03-02 08:05|I|10|1", "1|2026-03-02 16:02|O|10|1", "1|2026-03-03 08:00|A|10|NULL", "1|2026-03-04 08:00|R|10|NULL",
-                     "2|2026-03-02 09:00|I|0|1", "2|2026-03-02 13:30|O|0|1"}, Rows("select userid, checktime, checktype, p_code, sensorid from checkinout order by userid, checktime"))
+                     "2|2026-03-02 09:00|I|0|1", "2|2026-03-02 13:30|O|0|1"}, Rows("select userid, checktime, checktype, p_code, sensorid from checkinout where userid < 3 order by userid, checktime"))
         Check.Equal(4, f.DG1.Rows.Count, "the first employee's days in review")
+        ' Employee 3's evening shift (20:00-04:00) holds 20:10 and, after midnight, 04:05; 18:00 is in no shift.
+        Check.Lines({"2026-03-02 18:00|0", "2026-03-02 20:10|31", "2026-03-03 04:05|31"}, Rows("select checktime, p_code from checkinout where userid = 3 and sensorid = 1 order by checktime"))
     End Sub
 
     <Test>
@@ -143,6 +146,28 @@ Public Class ImportTests
         f.DG1.Rows(1).Cells(7).Value = True
         Press(f.Button5)
         Check.Equal(0, Rows("select * from checkinout where userid = 1 and checktime < '2026/03/03 08:30'").Count, "the ticked rows deleted")
+    End Sub
+
+    <Test>
+    Public Shared Sub Punches_added_edited_and_matched_again_find_the_second_and_the_night_shift()
+        Dim f = Review()
+        xdep_allow_a = 1
+        db.Execute("insert into period (emp_code, p_code, p_name, p_from, p_to) values (1, 12, 'ليلي', '1900/01/01 22:00', '1900/01/01 06:00')")
+        f.D4.Value = New Date(2026, 3, 5)
+        f.d5.Value = New Date(2026, 3, 5)
+        f.RadioButton4.Checked = True
+        For Each h In {16.67, 5.5, 22.17, 18}
+            f.d6.Value = New Date(2026, 3, 5).AddMinutes(Math.Round(h * 60))
+            Press(f.Button3)
+        Next
+        ' 07:30-17:00 for the day shift, 21:30-07:00 for the night shift; 18:00 is in neither.
+        Check.Lines({"05:30|12", "16:40|10", "18:00|0", "22:10|12"}, Rows("select to_char(checktime, 'HH24:MI'), p_code from checkinout where checktime >= '2026/03/05' order by checktime"))
+        f.DG1.CurrentCell = f.DG1.Rows(7).Cells(1)
+        f.d6.Value = New Date(2026, 3, 5, 23, 0, 0)
+        Press(f.Button4)
+        db.Execute("update checkinout set p_code = 0")
+        Press(f.Button7)
+        Check.Lines({"05:30|12", "16:40|10", "22:10|12", "23:00|12"}, Rows("select to_char(checktime, 'HH24:MI'), p_code from checkinout where checktime >= '2026/03/05' order by checktime"))
     End Sub
 
     <Test>
