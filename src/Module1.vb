@@ -788,4 +788,79 @@ rer2:
         Return cmd
     End Function
 
+    ''' <summary>
+    ''' The shift (p_code) of the employee's that the time t1 falls in, its window widened by the
+    ''' allowances; 0 when none. in_out, in_out2, absent and in_out3 match their punches by it.
+    ''' </summary>
+    Public Function get_pcode(ByVal xemp As Integer, ByVal t1 As Date) As Integer
+        Dim rsx As New ADODB.Recordset
+        Dim dy1, dy5 As Date
+        Dim i2, i3, i, x As Integer
+        Dim t4, t5, t6 As Date
+        dy1 = New Date(599266080000000000)
+        dy1 = New Date(599266080000000000)
+
+        rsx.Open("select * from period where emp_code = " & xemp, db)
+
+        ' Both products are used as minute counts by DateAdd below.
+        i2 = xcom_allow_b * 60
+        i3 = xdep_allow_a * 60
+        ' With no period row, x stays 0 and is written as tpcode. The left join in put_d then
+        ' leaves the period name empty.
+        If rsx.RecordCount = 0 Then
+            x = 0
+        Else
+            For i = 1 To rsx.RecordCount
+                ' Each row's own window.
+                dy1 = rsx.Fields("p_from").Value
+                dy5 = rsx.Fields("p_to").Value
+                ' Moving both ends onto 1900-01-01 keeps only the time of day, so they compare with
+                ' t5, which is built on the same base date.
+                dy1 = New Date(1900, 1, 1, dy1.Hour, dy1.Minute, dy1.Second)
+                dy5 = New Date(1900, 1, 1, dy5.Hour, dy5.Minute, dy5.Second)
+
+
+                ' Widen the shift window by the allowances. For example, p_from 08:00 and p_to 16:00
+                ' with i2 = 30 and i3 = 60 give 07:30 to 17:00.
+                dy1 = DateAdd(DateInterval.Minute, -i2, dy1)
+                dy5 = DateAdd(DateInterval.Minute, i3, dy5)
+
+                t4 = t1
+                t6 = New Date(1900, 1, 2, t4.Hour, t4.Minute, t4.Second)
+                If dy5 < dy1 Then   'عند الانتقال من اليوم الي اليوم
+                    ' A punch before the window's start hour lies after midnight, on the next day.
+                    If t4.Hour < dy1.Hour Then
+                        t5 = New Date(1900, 1, 2, t4.Hour, t4.Minute, t4.Second)
+                    Else
+                        t5 = New Date(1900, 1, 1, t4.Hour, t4.Minute, t4.Second)
+
+                    End If
+
+                Else  ' عند حدوث بصمات الحضور والانصراف في يوم واحد 
+                    t5 = New Date(1900, 1, 1, t4.Hour, t4.Minute, t4.Second)
+
+                End If
+
+                t6 = New Date(1900, 1, 1, t4.Hour, t4.Minute, t4.Second)
+                If dy5 < dy1 Then
+                    t4 = New Date(1900, 1, 2, dy5.Hour, dy5.Minute, dy5.Second)
+                Else
+                    t4 = New Date(1900, 1, 1, dy5.Hour, dy5.Minute, dy5.Second)
+                End If
+
+                ' On the first pass where t5 lies inside the window (dy1 to t4), the current row's
+                ' p_code is kept and the loop stops. Otherwise x ends as 0.
+                If t5 >= dy1 And t5 <= t4 Then
+                    x = rsx.Fields("p_code").Value
+                    Exit For
+                Else
+                    x = 0
+                End If
+
+                rsx.MoveNext()
+            Next
+        End If
+        rsx.Close()
+        Return x
+    End Function
 End Module

@@ -72,7 +72,7 @@ Public Class in_out
         rs.Fields("tuserid").Value = Val(TextBox1.Text)
         rs.Fields("tchecktype").Value = xtype()
         rs.Fields("tchecktime").Value = t1
-        rs.Fields("tpcode").Value = in_out3.get_pcode(Val(TextBox1.Text), t1)
+        rs.Fields("tpcode").Value = get_pcode(Val(TextBox1.Text), t1)
         rs.Update()
         rs.Close()
         TextBox1.Text = ""
