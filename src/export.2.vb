@@ -162,8 +162,8 @@ Partial Public Class export
                                 End While
                                 write_log("44  ")
                                 write_log("تم الاتنويل  ")
+                                rslog.Close()
                             End If
-                            rslog.Close()
                             tt = True
                             write_log("55  ")
                         Else
@@ -225,10 +225,10 @@ Partial Public Class export
 
 
                                 End While
+                                rslog.Close()
                             End If
                             write_log("77  ")
                             write_log("تم التنزيل  ")
-                            rslog.Close()
                             tt = True
                         Else
                             Me.Refresh()
@@ -270,6 +270,11 @@ Partial Public Class export
                 db.Execute("delete from checkinout where  CHECKTIME >='" & D1.Value.Date & " 00:00:00 ' and CHECKTIME <='" & D2.Value.Date & " 23:59:59'" & ST2)
             Else
                 rsrmax.Close()
+                Button2.Visible = True
+                Button3.Visible = True
+                Button4.Visible = True
+                Button5.Visible = True
+                PB1.Visible = False
                 Exit Sub
             End If
 
@@ -365,9 +370,9 @@ Partial Public Class export
         rsr.Close()
         Dim rstemp, rsr_inout, rsget_tmp As New ADODB.Recordset
 
-        ' tmpcheck rows are copied with sensorid 1 and keep their own tpcode, with no period
-        ' matching.
-        rstemp.Open("select * from tmpcheck where tchecktime > '" & xtdate & "'", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        ' tmpcheck rows of the range and employee imported are copied with sensorid 1 and keep
+        ' their own tpcode, with no period matching.
+        rstemp.Open("select * from tmpcheck where tchecktime >='" & D1.Value.Date & " 00:00:00' and tchecktime <='" & D2.Value.Date & " 23:59:59'" & Replace(ST2, "userid", "tuserid"), db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         rsr_inout.Open("select USERID,CHECKTIME,CHECKTYPE,sensorid,p_code from checkinout", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         For irow = 1 To rstemp.RecordCount
             rsr_inout.AddNew()

@@ -128,7 +128,7 @@ Partial Public Class export
                         Else
                             If xday = xvac Or xday = xvac2 Or xday = xvac3 Then
 
-                                rs5.Open("select * from CHECKINOUT where CHECKTIME = '" & D1.Value.Date & xxdate & "' and (CHECKTYPE = '" & "I" & "' or CHECKTYPE = '" & "O" & "')  and userid = " & rs3!em_code & " and p_code = " & rs!p_code, db)
+                                rs5.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & Format(xxdate, "yyyy/MM/dd") & "' and (CHECKTYPE = '" & "I" & "' or CHECKTYPE = '" & "O" & "')  and userid = " & rs3!em_code & " and p_code = " & rs!p_code, db)
                                 If rs5.RecordCount = 0 Then
                                     rscheck.AddNew()
                                     rscheck!USERID = rs3!em_code
@@ -203,7 +203,7 @@ Partial Public Class export
                                 If xday1 = xvac Or xday1 = xvac2 Or xday1 = xvac3 Then
                                     rscheck.AddNew()
                                     rscheck!USERID = rs3!em_code
-                                    rscheck!CHECKTIME = D1.Value.Date & xxdate
+                                    rscheck!CHECKTIME = xxdate
                                     rscheck!CHECKTYPE = "A"
                                     rscheck.Update()
                                 Else

@@ -11,10 +11,12 @@ Public Class ImportTests
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "employ-devices")
         IO.Directory.CreateDirectory(dir)
         Environment.SetEnvironmentVariable("EMPLOY_DEVICES", dir)
-        IO.File.WriteAllLines(IO.Path.Combine(dir, "127.0.0.1.txt"), {"1" & vbTab & "2026-03-02 08:05:00" & vbTab & "0", "1" & vbTab & "2026-03-02 16:02:00" & vbTab & "1", "3" & vbTab & "2026-03-02 18:00:00" & vbTab & "0", "3" & vbTab & "2026-03-02 20:10:00" & vbTab & "0", "3" & vbTab & "2026-03-03 04:05:00" & vbTab & "1"})
+        IO.File.WriteAllLines(IO.Path.Combine(dir, "127.0.0.1.txt"), {"1" & vbTab & "2026-03-02 08:05:00" & vbTab & "0", "1" & vbTab & "2026-03-02 16:02:00" & vbTab & "1", "1" & vbTab & "2026-03-03 08:10:00" & vbTab & "0", "3" & vbTab & "2026-03-02 18:00:00" & vbTab & "0", "3" & vbTab & "2026-03-02 20:10:00" & vbTab & "0", "3" & vbTab & "2026-03-03 04:05:00" & vbTab & "1"})
         IO.File.WriteAllLines(IO.Path.Combine(dir, "127.0.0.2.txt"), {"2" & vbTab & "2026-03-02 09:00:00" & vbTab & "0", "2" & vbTab & "2026-03-02 13:30:00" & vbTab & "1"})
         db.Execute("insert into DevicesP (dvtype, i_p1, i_p2, i_p3, i_p4, chkinvar, chkoutvar, xport) values (0, '1', '0', '0', '127', 'I', 'O', 4370)")
         db.Execute("insert into DevicesP (dvtype, i_p1, i_p2, i_p3, i_p4, chkinvar, chkoutvar, xport) values (1, '2', '0', '0', '127', 'I', 'O', 4370)")
+        IO.File.WriteAllText(IO.Path.Combine(dir, "127.0.0.3.txt"), "")
+        db.Execute("insert into DevicesP (dvtype, i_p1, i_p2, i_p3, i_p4, chkinvar, chkoutvar, xport) values (0, '3', '0', '0', '127', 'I', 'O', 4370)")
     End Sub
 
     Private Shared Function Import(ByVal d1 As Date, ByVal d2 As Date) As export
@@ -33,9 +35,10 @@ Public Class ImportTests
         Devices()
         AttendanceTests.Employee(3, "منصور")
         Dim f = Import(New Date(2026, 3, 2), New Date(2026, 3, 4))
-        ' Employee 1 works by shift (day off Tuesday): his missing Tuesday is a day off (A), his
-        ' missing Wednesday unspecified (R), at his shift's start. Employee 2 is paid by the hour.
-        Check.Lines({"1|2026-03-02 08:05|I|10|1", "1|2026-03-02 16:02|O|10|1", "1|2026-03-03 08:00|A|10|NULL", "1|2026-03-04 08:00|R|10|NULL",
+        ' Employee 1 works by shift (day off Tuesday): his Tuesday worked stays as it is, his
+        ' missing Wednesday is unspecified (R), at his shift's start. Employee 2 is paid by the
+        ' hour. The third device has no punches.
+        Check.Lines({"1|2026-03-02 08:05|I|10|1", "1|2026-03-02 16:02|O|10|1", "1|2026-03-03 08:10|I|10|1", "1|2026-03-04 08:00|R|10|NULL",
                      "2|2026-03-02 09:00|I|0|1", "2|2026-03-02 13:30|O|0|1"}, Rows("select userid, checktime, checktype, p_code, sensorid from checkinout where userid < 3 order by userid, checktime"))
         Check.Equal(4, f.DG1.Rows.Count, "the first employee's days in review")
         ' Employee 3's evening shift (20:00-04:00) holds 20:10 and, after midnight, 04:05; 18:00 is in no shift.
@@ -63,6 +66,7 @@ Public Class ImportTests
         Press(f.Button1)
         Check.Equal("تم استيراد بيانات خلال هذه الفترة من قبل .. هل تريد اعادة الاستيراد؟", Dialogs.Shown.Last())
         Check.Equal(2, Rows("select * from checkinout").Count, "No keeps the punches")
+        Check.True(f.Button2.Visible And f.Button5.Visible And Not f.PB1.Visible, "No gives the buttons back")
 
         db.Execute("update basic set xls = 0, mach = 1")
         AttendanceTests.Employee(3, "منصور")
@@ -76,13 +80,16 @@ Public Class ImportTests
         Press(o.Button1)
         Dim a = Forms.absent
         a.Show()
-        a.d3.Value = New Date(2026, 3, 6) : a.TextBox1.Text = "3" : a.D1.Value = New Date(2026, 3, 6, 8, 0, 0)
+        a.d3.Value = New Date(2026, 3, 4) : a.TextBox1.Text = "3" : a.D1.Value = New Date(2026, 3, 4, 8, 0, 0)
         Press(a.Button1)
         f.RadioButton2.Checked = False : f.RadioButton1.Checked = True
         f.D1.Value = New Date(2026, 3, 5) : f.D2.Value = New Date(2026, 3, 5)
         Press(f.Button1)
-        ' His evening shift, with no punch that day, is filled in as unspecified (R).
-        Check.Lines({"3|2026-03-05 08:00|I|30|1", "3|2026-03-05 16:00|O|30|1", "3|2026-03-05 20:00|R|31|NULL", "3|2026-03-06 08:00|B|30|1"}, Rows("select userid, checktime, checktype, p_code, sensorid from checkinout where userid = 3 order by checktime, p_code"))
+        f.D1.Value = New Date(2026, 3, 4) : f.D2.Value = New Date(2026, 3, 4)
+        Press(f.Button1)
+        ' Each import copies the manual entries of its own days, once. His evening shift, with no
+        ' punch that day, is filled in as unspecified (R).
+        Check.Lines({"3|2026-03-04 08:00|B|30|1", "3|2026-03-04 20:00|R|31|NULL", "3|2026-03-05 08:00|I|30|1", "3|2026-03-05 16:00|O|30|1", "3|2026-03-05 20:00|R|31|NULL"}, Rows("select userid, checktime, checktype, p_code, sensorid from checkinout where userid = 3 order by checktime, p_code"))
         Check.Equal(0, Rows("select * from checkinout where userid = 2").Count, "the devices were not read")
     End Sub
     Private Shared Function Review() As export
