@@ -101,7 +101,7 @@ Partial Public Class export
         rsr = New ADODB.Recordset
         d3 = New DateTime(d5.Value.Year, d5.Value.Month, d5.Value.Day, d6.Value.Hour, d6.Value.Minute, d6.Value.Second)
         ' The same check time already exists for this user, so the new record is refused.
-        rsr.Open("select * from CHECKINOUT where CHECKTIME = '" & d3 & "'  and userid = " & Val(ComboBox1.SelectedValue), db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+        rsr.Open("select * from CHECKINOUT where CHECKTIME = '" & d3 & "'  and userid = " & Val(ComboBox2.SelectedValue), db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         If rsr.RecordCount > 0 Then
             MsgBox("هذا التوقيت مسجل من قبل", MsgBoxStyle.Critical, xapp)
             rsr.Close()
@@ -250,7 +250,7 @@ Partial Public Class export
             For i = 0 To DG1.Rows.Count - 1
                 ' Column 7 is the check box that marks rows for deletion or period filling.
                 If DG1.Rows(i).Cells(7).Value = True Then
-                    CreateCommand("delete from CHECKINOUT where CHECKTIME = ? ", DG1.Rows(i).Cells(14).Value).Execute()
+                    CreateCommand("delete from CHECKINOUT where CHECKTIME = ? and userid = ?", DG1.Rows(i).Cells(14).Value, Val(ComboBox2.SelectedValue)).Execute()
                 End If
             Next
         End If
@@ -336,9 +336,9 @@ Partial Public Class export
         Next
         For i = 0 To DG1.Rows.Count - 1
             If DG1.Rows(i).Cells(10).Value = True Then
-                ' A checked day with no period, or with an unspecified period, blocks saving
-                ' unless its code is 0 or 1.
-                If IIf(IsDBNull(DG1.Rows(i).Cells(6).Value), "", DG1.Rows(i).Cells(6).Value) = "" Or IIf(IsDBNull(DG1.Rows(i).Cells(6).Value), "", DG1.Rows(i).Cells(6).Value) = "غير محدد" Then
+                ' A checked day with no status, or an unspecified one, blocks saving unless its
+                ' code is 0 or 1.
+                If IIf(IsDBNull(DG1.Rows(i).Cells(5).Value), "", DG1.Rows(i).Cells(5).Value) = "" Or IIf(IsDBNull(DG1.Rows(i).Cells(5).Value), "", DG1.Rows(i).Cells(5).Value) = "غير محدد" Then
                     If DG1.Rows(i).Cells(11).Value <> 0 And DG1.Rows(i).Cells(11).Value <> 1 Then
                         MsgBox("برجاء استكمال الفترات و الايام الغير محددة", MsgBoxStyle.OkOnly, xapp)
                         Exit Sub
@@ -356,8 +356,8 @@ Partial Public Class export
 
         a = MsgBox("هل تريد حفظ فترة الحساب للعامل ؟", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2)
         If a = MsgBoxResult.Yes Then
-            ' Before the new assignment, this user's records linked to calc_p_id 1 are released.
-            db.Execute("Update CHECKINOUT set calc_p_id = null where calc_p_id = 1 and userid = " & Val(ComboBox2.SelectedValue))
+            ' Before the new assignment, this user's records linked to the chosen period are released.
+            db.Execute("Update CHECKINOUT set calc_p_id = null where calc_p_id = " & Val(ComboBox4.SelectedValue) & " and userid = " & Val(ComboBox2.SelectedValue))
 
             For i = 0 To DG1.Rows.Count - 1
                 ' Every grid row is written: checked rows get the chosen period and their code,

@@ -111,10 +111,10 @@ Partial Public Class export
         Dim rs1 As Recordset
         xp_tsk = True
         rs1 = New Recordset
-        ' The upper bound is one day after D4 and is inclusive, so all of D4 is covered. For
+        ' The upper bound is one day after D4 and is exclusive, so all of D4 is covered. For
         ' example, D3 = 1 Mar and D4 = 5 Mar read from 1 Mar 00:00 up to 6 Mar 00:00. The pairing
         ' pass below depends on the rows coming in CHECKTIME order.
-        rs1.Open("SELECT CHECKINOUT.*,calc_period.calc_period_name, emp_data.em_name, emp_data.Period, emp_data.hour, emp_data.hourn, Period.p_name FROM " & "CHECKINOUT " & "LEFT OUTER JOIN calc_period ON CHECKINOUT.calc_p_id = calc_period.calc_period_id LEFT OUTER JOIN " & "emp_data ON CHECKINOUT.USERID = emp_data.em_code LEFT OUTER JOIN Period ON CHECKINOUT.p_code = Period.p_code" & " where (CHECKTIME >='" & D3.Value.Date & "' and CHECKTIME <='" & DateAdd(DateInterval.Day, 1, D4.Value.Date) & "') " & " and em_code = " & Val(ComboBox2.SelectedValue) & " order by em_code,CHECKTIME,CHECKTYPE", db)
+        rs1.Open("SELECT CHECKINOUT.*,calc_period.calc_period_name, emp_data.em_name, emp_data.Period, emp_data.hour, emp_data.hourn, Period.p_name FROM " & "CHECKINOUT " & "LEFT OUTER JOIN calc_period ON CHECKINOUT.calc_p_id = calc_period.calc_period_id LEFT OUTER JOIN " & "emp_data ON CHECKINOUT.USERID = emp_data.em_code LEFT OUTER JOIN Period ON CHECKINOUT.p_code = Period.p_code" & " where (CHECKTIME >='" & D3.Value.Date & "' and CHECKTIME <'" & DateAdd(DateInterval.Day, 1, D4.Value.Date) & "') " & " and em_code = " & Val(ComboBox2.SelectedValue) & " order by em_code,CHECKTIME,CHECKTYPE", db)
 
         yyy = False
         Dim f As Boolean
@@ -218,7 +218,7 @@ Partial Public Class export
                 End If
                 mdr.Item(6) = "ساعات عمل"
                 If rs1.Fields("CHECKTYPE").Value = xinvar Then
-                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", Format(rs1.Fields("CHECKTIME").Value, "HH:mm:ss tt"))
+                    mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
                     aaaa = rs1.Fields("CHECKTIME").Value
                     mdr.Item(11) = 0
 
@@ -244,7 +244,7 @@ Partial Public Class export
                     mdr.Item(11) = 2
                     mdr.Item(15) = 5
                 ElseIf rs1.Fields("CHECKTYPE").Value = xoutvar Then
-                    mdr.Item(4) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", Format(rs1.Fields("CHECKTIME").Value, "HH:mm:ss tt"))
+                    mdr.Item(4) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
                     mdr.Item(11) = 1
                 End If
             End If
@@ -268,8 +268,8 @@ Partial Public Class export
             If IIf(IsDBNull(dr.Item(11)), 0, dr.Item(11)) <> 2 And IIf(IsDBNull(dr.Item(11)), 0, dr.Item(11)) = c Then
                 If dr.Item(11) = 0 Then
                     ' Two check-ins in a row: the earlier one, at index mm, is the one without a
-                    ' check-out. The row at index 0 is never relabelled here.
-                    If mm > 0 Then
+                    ' check-out.
+                    If mm >= 0 Then
                         task_table.Rows(mm).Item(13) = 10
                         task_table.Rows(mm).Item(5) = "حضور بدون انصراف"
                         task_table.Rows(mm).Item(15) = 6
@@ -277,9 +277,8 @@ Partial Public Class export
                     w1 = dr.Item(2)
                     w2 = dr.Item(3)
                     aaaa = task_table.Rows(mm).Item(14)
-                    ' The flag is matched on CHECKTIME alone, taken from column 14, which keeps
-                    ' the raw time even where column 3 holds a formatted one.
-                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & aaaa & "'")
+                    ' The flag is matched on this employee's CHECKTIME, taken from column 14.
+                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & aaaa & "' and userid = " & ComboBox2.SelectedValue)
                 Else
                     ' Two check-outs in a row: the current row is the one without a check-in, so
                     ' mm is moved to it before its time is flagged.
@@ -289,7 +288,7 @@ Partial Public Class export
                     w1 = dr.Item(2)
                     w2 = dr.Item(4)
                     aaaa = task_table.Rows(mm).Item(14)
-                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & aaaa & "'")
+                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & aaaa & "' and userid = " & ComboBox2.SelectedValue)
                     task_table.Rows(mm).Item(15) = 6
 
                 End If

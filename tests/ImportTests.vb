@@ -92,10 +92,10 @@ Public Class ImportTests
         Check.Lines({"3|2026-03-04 08:00|B|30|1", "3|2026-03-04 20:00|R|31|NULL", "3|2026-03-05 08:00|I|30|1", "3|2026-03-05 16:00|O|30|1", "3|2026-03-05 20:00|R|31|NULL"}, Rows("select userid, checktime, checktype, p_code, sensorid from checkinout where userid = 3 order by checktime, p_code"))
         Check.Equal(0, Rows("select * from checkinout where userid = 2").Count, "the devices were not read")
     End Sub
-    Private Shared Function Review() As export
+    Private Shared Function Review(ByVal ParamArray more() As String) As export
         Employees()
         For Each p In {"1,2026/03/02 08:05,I,10", "1,2026/03/02 16:02,O,10", "1,2026/03/03 08:00,I,10", "1,2026/03/03 09:00,I,10", "1,2026/03/04 08:00,R,10",
-                       "2,2026/03/02 09:00,I,0", "2,2026/03/02 13:30,O,0", "2,2026/03/03 09:00,I,0", "2,2026/03/03 12:00,O,0"}
+                       "2,2026/03/02 09:00,I,0", "2,2026/03/02 13:30,O,0", "2,2026/03/03 09:00,I,0", "2,2026/03/03 12:00,O,0"}.Concat(more)
             Dim v = p.Split(","c)
             db.Execute("insert into checkinout (userid, checktime, checktype, p_code) values (" & v(0) & ", '" & v(1) & "', '" & v(2) & "', " & v(3) & ")")
         Next
@@ -121,6 +121,35 @@ Public Class ImportTests
         Dim f = Review()
         Check.Lines({"03-02 08:05||صباحي|0", "03-02 16:02||صباحي|0", "03-03 08:00|حضور بدون انصراف|صباحي|Pink", "03-03 09:00||صباحي|0", "03-04 08:00|غير محدد|صباحي|Tomato"}, Grid(f))
         Check.Lines({"2026-03-03 08:00"}, Rows("select checktime from checkinout where repeat = 10"))
+    End Sub
+
+    <Test>
+    Public Shared Sub Review_flags_adds_deletes_and_assigns_periods_for_the_chosen_employee_only()
+        db.Execute("insert into calc_period values (1, 'مارس'), (2, 'أبريل')")
+        Dim f = Review("1,2026/03/02 07:00,I,10", "2,2026/03/03 08:00,I,0", "1,2026/03/05 00:00,A,10")
+        Check.Equal(6, f.DG1.Rows.Count, "the days up to D4, not the midnight after")
+        Check.Equal("حضور بدون انصراف", f.DG1.Rows(0).Cells(5).Value)
+        Check.Lines({"1|2026-03-02 07:00", "1|2026-03-03 08:00"}, Rows("select userid, checktime from checkinout where repeat = 10 order by checktime"))
+
+        f.ComboBox1.SelectedValue = "2"
+        f.d5.Value = New Date(2026, 3, 2) : f.d6.Value = New Date(2026, 3, 2, 16, 2, 0)
+        Press(f.Button3)
+        Check.Equal("هذا التوقيت مسجل من قبل", Dialogs.Shown.Last())
+        f.DG1.Rows(3).Cells(7).Value = True
+        Press(f.Button5)
+        Check.Lines({"1|2026-03-02 16:02", "2|2026-03-03 08:00"}, Rows("select userid, checktime from checkinout where checktime in ('2026/03/02 16:02', '2026/03/03 08:00') order by userid, checktime"))
+
+        f.put_acc()
+        f.ComboBox4.SelectedValue = "1"
+        Press(f.Button14)
+        Press(f.Button9)
+        Check.Equal("برجاء استكمال الفترات و الايام الغير محددة", Dialogs.Shown.Last())
+        f.DG1.Rows(4).Cells(10).Value = False
+        Press(f.Button9)
+        f.D4.Value = New Date(2026, 3, 3) : f.D3.Value = New Date(2026, 3, 3)
+        f.ComboBox4.SelectedValue = "2"
+        Press(f.Button9)
+        Check.Lines({"2026-03-02 07:00|1", "2026-03-02 08:05|1", "2026-03-02 16:02|1", "2026-03-03 09:00|2", "2026-03-04 08:00|NULL"}, Rows("select checktime, calc_p_id from checkinout where userid = 1 and checktime < '2026/03/05' order by checktime"))
     End Sub
 
     <Test>
@@ -205,7 +234,6 @@ Public Class ImportTests
     <Test>
     Public Shared Sub Accounting_period_added_and_saved_onto_ticked_days()
         Dim f = Review()
-        Press(f.Button14)
         Press(f.Button9)
         Check.Equal("أختار فترة الحساب أولاً", Dialogs.Shown.Last())
         Dialogs.OnOpen(Of prd_add)(Sub(d)
@@ -240,6 +268,7 @@ Public Class ImportTests
         f.ComboBox2.SelectedValue = "2"
         Dialogs.Pump()
         Dim file = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel_report", "report.xls")
+        Check.Equal(New Date(2026, 3, 2, 9, 0, 0), f.DG1.Rows(0).Cells(3).Value, "the punch's own time")
         Press(f.Button12)
         Dim text = IO.File.ReadAllLines(file)
         ' Two days of 4 basic hours; 4:30 + 3:00 worked.
