@@ -259,7 +259,7 @@ Public Class calc_sale
                     ' Days paid are the calendar days from the period's first to its last punch,
                     ' both ends counted, across all employees. Example: the 1st to the 26th gives
                     ' 26, and the prorated salary is then 3000 / 30 × 26 = 2600.
-                    n_dd1 = CInt(DateDiff("d", f1, f2) + 1)
+                    n_dd1 = CInt(DateDiff("d", f1.Date, f2.Date) + 1)
 
                     n_dd_cp = n_sal / n_dd * n_dd1
 
@@ -316,7 +316,7 @@ Public Class calc_sale
                                         c_sh_ou = CDate(rs2.Fields("CHECKTIME").Value)
                                         x_t1 = New Date(d1.Year, d1.Month, d1.Day, c_sh_ou.Hour, c_sh_ou.Minute, 0)
                                         x_t2 = New Date(d1.Year, d1.Month, d1.Day, p_ou_time.Hour, p_ou_time.Minute, 0)
-                                        v1 = DateDiff(DateInterval.Minute, x_t1, x_t2) / 60
+                                        v1 = DateDiff(DateInterval.Minute, x_t2, x_t1) / 60
                                         If v1 > allowP Then late_p = late_p + v1 - allowP
                                     Else
                                         If smin = 1 Then
@@ -419,7 +419,7 @@ Public Class calc_sale
                                 ' In on the same shift and day can take it back.
                                 If c_sh_in < c_sh_in_t Then
 
-                                    n_eT = DateDiff(DateInterval.Minute, x_t2, p_ou_x) / 60
+                                    n_eT = DateDiff(DateInterval.Minute, p_ou_x, x_t2) / 60
                                     If Math.Abs(n_eT) > 12 Then
                                         n_eT = 24 - n_eT
                                         If n_eT * 60 > p_iu_dis_a Then p_RR_dis = p_RR_dis + n_eT - p_iu_dis_a / 60
@@ -432,9 +432,10 @@ Public Class calc_sale
                                     End If
                                 Else
                                     ' This branch handles an Out at or after the early-leave
-                                    ' limit; any time past e_t (p_to) is added to overtime.
-                                    If p_ou_x > e_t Then
-                                        n_eT = DateDiff(DateInterval.Minute, e_t, p_ou_x) / 60
+                                    ' limit; any time past the shift's end (x_t2) is added to
+                                    ' overtime.
+                                    If p_ou_x > x_t2 Then
+                                        n_eT = DateDiff(DateInterval.Minute, x_t2, p_ou_x) / 60
                                         p_RR_dis += n_eT
                                     End If
                                 End If
@@ -449,9 +450,9 @@ Public Class calc_sale
                         ' or check types X, B and R. Each one costs a full shift.
                         rs2.Open("Select * from checkinout where userid = " & rs.Fields("em_code").Value & "and p_code = " & rsperiod.Fields("p_code").Value & " and calc_p_id = " & Val(ComboBox2.SelectedValue) & " And (isnull(repeat,0) = 10 or checktype = 'X' Or checktype = 'B' Or checktype = 'R')  order by checktime", db)
                         ' This is the shift length in hours, charged whole for each absence
-                        ' record. When p_to is after p_from it is the minutes between them divided
-                        ' by 60, e.g. 08:00–16:00 gives 8.
-                        v_time = IIf(rsperiod.Fields("p_to").Value < rsperiod.Fields("p_from").Value, DateDiff(DateInterval.Minute, DateAdd(DateInterval.Day, 1, CDate(rsperiod.Fields("p_to").Value)), CDate(rsperiod.Fields("p_from").Value)) / 60, DateDiff(DateInterval.Minute, CDate(rsperiod.Fields("p_from").Value), CDate(rsperiod.Fields("p_to").Value))) / 60
+                        ' record: the minutes from p_from to p_to divided by 60, e.g. 08:00–16:00
+                        ' gives 8, with p_to on the next day when it is before p_from.
+                        v_time = IIf(rsperiod.Fields("p_to").Value < rsperiod.Fields("p_from").Value, DateDiff(DateInterval.Minute, CDate(rsperiod.Fields("p_from").Value), DateAdd(DateInterval.Day, 1, CDate(rsperiod.Fields("p_to").Value))), DateDiff(DateInterval.Minute, CDate(rsperiod.Fields("p_from").Value), CDate(rsperiod.Fields("p_to").Value))) / 60
                         While Not rs2.EOF
                             ' repeat = 10 is tested first, so it wins over the check type. Values
                             ' 10 and R go to tot_repeat (times fn_p), X goes to tot_without (times
@@ -511,6 +512,7 @@ Public Class calc_sale
                         .Fields("Sub").Value = t_sub
                         .Fields("extra").Value = t_ext
                         .Fields("ins_val").Value = ins_v
+                        .Fields("tot_loan").Value = w_v_outsout
                         ' Net pay for daily-paid staff is prorated salary plus overtime value and
                         ' extra, minus lateness, insurance, break overrun, the three absence
                         ' values and deductions. Loans are not part of it. Example: 2600 + 37.5 −

@@ -40,9 +40,32 @@ Public Class PayrollTests
         Check.Lines({"1|500|5|1|18.75|0.5|6.25|8|100|8|50|8|100|25|100|50|287.5"}, Rows("select emp_id, tot_sal_cp, tot_sal_d, tot_over, tot_over_v, tot_late, tot_late_v, tot_repeat, tot_repeat_v, tot_with, tot_with_v, tot_without, tot_without_v, sub, extra, ins_val, net_sal from sal_tbl where emp_id = 1"))
         ' Hourly: 4:30 + 3:00 = 7.5 hours x 20 = 150, incentive 10, instalment 30: net 130.
         Check.Lines({"2|7.5|150|10|0|30|130"}, Rows("select emp_id, tot_hr, tot_hr_v, extra, sub, tot_loan, net_sal from sal_tbl where emp_id = 2"))
-        Check.Equal("1|أحمد|3000.00|18.75|100.00|618.75 عن 5 يوم|6.25|100.00|50.00|100.00|25.00|0.00||281.25|50|287.5", GridRow(f, 0))
+        Check.Equal("1|أحمد|3000.00|18.75|100.00|618.75 عن 5 يوم|6.25|100.00|50.00|100.00|25.00|0.00|0|281.25|50|287.5", GridRow(f, 0))
         Check.Equal("2|سمير|20.00 في الساعة |0.00|10.00|160.00||0.00|0.00|0.00|0.00|0.00|30|30.00|0|130", GridRow(f, 1))
         Check.Equal("|||18.75|110|0|6.25|100|50|100|25|0|30|311.25|50|417.5", GridRow(f, 2), "the totals row")
+    End Sub
+
+    <Test>
+    Public Shared Sub Early_leave_break_overrun_loans_days_and_a_night_shift_charged()
+        ' Both paid 3600 a 30-day month, 8 hours a day (15.00 an hour), with 15 minutes' grace.
+        ' Employee 3 works 09:00-17:00 with half an hour's break, employee 4 22:00-06:00.
+        db.Execute("update basic set sub_fact = 1, ext_fact = 1, fn_p = 1, oabs = 1, uabs = 1, com_allow_a = 0.25, dep_allow_b = 0.25, dep_allow_a = 0")
+        db.Execute("insert into emp_data (em_code, em_name, em_salary, hour, hpday, dcount, allowp_h, ins_val) values (3, 'منصور', 3600, 0, '1900/01/01 08:00', 30, 0.5, 40), (4, 'كريم', 3600, 0, '1900/01/01 08:00', 30, 0, 0)")
+        db.Execute("insert into period (emp_code, p_code, p_name, p_from, p_to) values (3, 30, 'صباحي', '1900/01/01 09:00', '1900/01/01 17:00'), (4, 40, 'ليلي', '1900/01/01 22:00', '1900/01/01 06:00')")
+        db.Execute("insert into calc_period (calc_period_id, calc_period_name) values (1, 'مارس')")
+        For Each p In {"3,2026/03/01 09:45,I", "3,2026/03/01 17:00,O", "3,2026/03/02 09:15,I", "3,2026/03/02 12:00,O", "3,2026/03/02 13:00,I", "3,2026/03/02 15:45,O", "3,2026/03/05 09:00,R",
+                       "4,2026/03/02 22:15,I", "4,2026/03/03 06:00,O", "4,2026/03/03 22:15,I", "4,2026/03/04 06:30,O", "4,2026/03/04 22:00,R"}
+            Dim v = p.Split(","c)
+            db.Execute("insert into checkinout (userid, checktime, checktype, p_code, calc_p_id) values (" & v(0) & ", '" & v(1) & "', '" & v(2) & "', " & v(0) & "0, 1)")
+        Next
+        db.Execute("insert into loan_d (emp_code, lo_code, p_date, aml) values (3, 1, '2026/03/03', 150)")
+        Compute("1")
+        ' 5 days (the 1st to the 5th) of 120 = 600. Employee 3: half an hour late, 1:15 early
+        ' less the grace (1 hour; the 12:00 leave is taken back by the return), 0.5 hour's break
+        ' over the allowance, the 5th unspecified (8 hours), insurance 40, loan 150 apart: net 410.
+        ' Employee 4: leaving at 06:00 is no overtime, at 06:30 half an hour; an absence costs
+        ' the shift's 8 hours: net 487.50.
+        Check.Lines({"3|600|5|0|0|1.5|22.5|0.5|7.5|8|120|150|410", "4|600|5|0.5|7.5|0|0|0|0|8|120|0|487.5"}, Rows("select emp_id, tot_sal_cp, tot_sal_d, tot_over, tot_over_v, tot_late, tot_late_v, latep, latep_v, tot_repeat, tot_repeat_v, tot_loan, net_sal from sal_tbl order by emp_id"))
     End Sub
 
     <Test>
