@@ -116,6 +116,7 @@ Public Class calc_sale
         rs.Close()
         ' No period is preselected, and the calculation checks the combo text before it runs.
         ComboBox2.SelectedIndex = -1
+        ComboBox2.Text = ""
 
     End Sub
 

@@ -301,12 +301,12 @@ Public Class frm_prn
                     ' The numeric result is turned into text on assignment.
                     tt1.Text = Val(xvar2) - Val(xvar1)
                 Else
-                    ' Here the difference is negative. For example, "10" and "8" give -2, and that
-                    ' value replaces the text14 set just above.
+                    ' Here the difference is negative. For example, "10" and "8" give -2, which
+                    ' goes into text15, beside the hours worked in text14.
                     If Val(xvar2) < Val(xvar1) Then
                         tt1 = rpt_Em.ReportDefinition.ReportObjects("text7")
                         tt1.Text = "اجمالي عدد الساعات الغير محققة خلال الفترة :"
-                        tt1 = rpt_Em.ReportDefinition.ReportObjects("text14")
+                        tt1 = rpt_Em.ReportDefinition.ReportObjects("text15")
                         tt1.Text = Val(xvar2) - Val(xvar1)
 
                     Else

@@ -49,6 +49,7 @@ Public Class hor_rep
         ' No employee is selected at start, so calc_hr exits on empty text until the user picks
         ' one.
         ComboBox1.SelectedIndex = -1
+        ComboBox1.Text = ""
     End Sub
 
     Sub calc_hr()
@@ -74,7 +75,7 @@ Public Class hor_rep
         ' Only employees with Hour = 1 get pairs. For the rest tmp_hr stays empty, so the grid is
         ' empty and the total is blank.
         If xc.Fields("Hour").Value = 1 Then
-            xrs.Open(" select * from checkinout where userid = " & xc.Fields("em_code").Value & " and ( checktime  >='" & D3.Value.Date & "' and checktime  <='" & D4.Value.Date & "' )  And isnull(repeat,0) <> 10 and (checktype = 'I' Or checktype = 'O')  order by checktime", db)
+            xrs.Open(" select * from checkinout where userid = " & xc.Fields("em_code").Value & " and ( checktime  >='" & D3.Value.Date & "' and checktime  <'" & DateAdd(DateInterval.Day, 1, D4.Value.Date) & "' )  And isnull(repeat,0) <> 10 and (checktype = 'I' Or checktype = 'O')  order by checktime", db)
 
             SUMM = 0
 
@@ -117,7 +118,7 @@ Public Class hor_rep
         m1.Close()
         ' Several in/out pairs on one check-in date are summed into a single row. A shift that
         ' crosses midnight counts on its start date.
-        m1.Open("select date ,sum(tot) as tot from tmp_hr group by date", db)
+        m1.Open("select date ,sum(tot) as tot from tmp_hr group by date order by date", db)
         table1.Clear()
         Dim t1 As DataRow
         While Not m1.EOF

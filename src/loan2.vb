@@ -119,6 +119,7 @@ Public Class loan2
             ComboBox1.SelectedValue = CStr(p.Fields("em_code").Value)
         Else
             ComboBox1.SelectedIndex = -1
+            ComboBox1.Text = ""
         End If
 
         p.Close()

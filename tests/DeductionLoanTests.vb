@@ -55,7 +55,7 @@ Public Class DeductionLoanTests
     End Sub
 
     <Test>
-    Public Shared Sub Deduction_without_employee_or_amount_and_loan_without_amount_refused()
+    Public Shared Sub Deduction_without_employee_or_amount_and_loan_without_amount_or_employee_refused()
         AttendanceTests.Employee(1, "أحمد")
         Dim d As New over2 With {.xnew = True, .xtype = 1}
         d.Show()
@@ -69,6 +69,12 @@ Public Class DeductionLoanTests
         l.Show()
         Press(l.Button6)
         Check.Equal("ادخل قيمه السلفه", Dialogs.Shown.Last())
+        AttendanceTests.Employee(2, "سمير")
+        Dim n As New loan2 With {.xnew_ = True}
+        n.Show()
+        n.TextBox2.Text = "500"
+        Press(n.Button6)
+        Check.Equal("ادخل اسم العامل", Dialogs.Shown.Last())
         Check.Equal(0, Rows("select * from sub_ext").Count + Rows("select * from loan").Count)
     End Sub
 

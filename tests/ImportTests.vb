@@ -288,6 +288,6 @@ Public Class ImportTests
         Press(f.Button11)
         Check.Lines({"2026/03/02|09:00 AM|NULL||ساعات عمل|", "2026/03/02|NULL|01:30 PM||ساعات عمل|", "2026/03/03|09:00 AM|NULL||ساعات عمل|", "2026/03/03|NULL|12:00 PM||ساعات عمل|"}, Rows("select f1, f2, f3, f4, f5, f6 from print where user_ = 3"))
         ' 8 basic hours, 7.5 worked: the report shows the half hour short.
-        Check.True(report.StartsWith("emp_rep.rpt") AndAlso report.Contains("text13: 8") AndAlso report.Contains("text14: -0.5") AndAlso report.Contains("text7: اجمالي عدد الساعات الغير محققة"), "the report's totals: " & report)
+        Check.True(report.StartsWith("emp_rep.rpt") AndAlso report.Contains("text13: 8") AndAlso report.Contains("text14: 7.5") AndAlso report.Contains("text15: -0.5") AndAlso report.Contains("text7: اجمالي عدد الساعات الغير محققة"), "the report's totals: " & report)
     End Sub
 End Class

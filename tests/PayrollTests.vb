@@ -71,6 +71,9 @@ Public Class PayrollTests
     <Test>
     Public Shared Sub Recompute_answered_No_keeps_the_rows_and_an_empty_period_writes_nothing()
         Period()
+        Forms.calc_sale.Show()
+        Press(Forms.calc_sale.Button1)
+        Check.Equal("اختار الفترة المحاسبية", Dialogs.Shown.Last())
         Dim f = Compute("1")
         db.Execute("delete from checkinout where checktype = 'X'")
         Dialogs.Answers.Enqueue(DialogResult.No)
@@ -133,8 +136,10 @@ Public Class PayrollTests
         xuser_code = 5
         Dim f = Forms.hor_rep
         f.Show()
+        f.D3.Value = New Date(2026, 2, 1)
+        Check.Equal(0, f.DG1.Rows.Count, "no employee chosen")
         f.ComboBox1.SelectedValue = "2"
-        f.D4.Value = New Date(2026, 3, 3)
+        f.D4.Value = New Date(2026, 3, 2)
         f.D3.Value = New Date(2026, 3, 1)
         Dialogs.Pump()
         Dim grid = f.DG1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", Enumerable.Range(0, 4).Select(Function(c) Convert.ToString(r.Cells(c).Value)))).ToList()
