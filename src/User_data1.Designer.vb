@@ -88,6 +88,7 @@ Partial Class User_data1
         Me.TextBox3.BackColor = System.Drawing.Color.WhiteSmoke
         Me.TextBox3.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
         Me.TextBox3.Location = New System.Drawing.Point(118, 72)
+        Me.TextBox3.MaxLength = 10
         Me.TextBox3.Name = "TextBox3"
         Me.TextBox3.UseSystemPasswordChar = True
         Me.TextBox3.Size = New System.Drawing.Size(150, 24)

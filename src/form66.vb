@@ -21,7 +21,8 @@ Friend Class form66
         End If
         ZApass = text1.Text
         Tprg_ = "Employ"
-        r2 = New ADODB.Recordset
+        ' The handler's own: a click on OK while the box's LostFocus runs it shows its message.
+        Dim r2 As New ADODB.Recordset
         Dim r3 As ADODB.Recordset
         Dim r4 As ADODB.Recordset
         Dim unknow As String

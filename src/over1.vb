@@ -4,8 +4,19 @@ Imports ADODB
 ''' add and edit through over2, delete.
 ''' </summary>
 Public Class over1
-    Public xtype As Integer
+    Private xtype_ As Integer
     Dim table As New DataTable
+
+    ''' <summary>The type listed; the menu sets it on the open form too, which then lists that type.</summary>
+    Public Property xtype As Integer
+        Get
+            Return xtype_
+        End Get
+        Set(ByVal value As Integer)
+            xtype_ = value
+            If IsHandleCreated Then put_d()
+        End Set
+    End Property
 
     Private Sub over1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         table.Columns.Add("كود", GetType(String))
@@ -21,7 +32,6 @@ Public Class over1
         DG1.Columns(5).Visible = False
     End Sub
 
-    ' The menu sets xtype before showing the form, which may be open already with the other type.
     Private Sub over1_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         put_d()
     End Sub

@@ -20,8 +20,10 @@ Public Class DeductionLoanTests
         Check.Equal(1, f.DG1.Rows.Count)
         Check.Equal("أحمد", f.DG1.Rows(0).Cells(1).Value)
 
+        ' The incentives menu item sets the type on the open deductions form and shows it.
         Dim g = Forms.over1
         g.xtype = 2
+        Check.True(g.Text = "الحوافز" And g.DG1.Rows.Count = 0, "the incentives listed")
         Dialogs.OnOpen(Of over2)(Sub(d)
                                      d.TextBox1.Text = "1"
                                      Leave(d.TextBox1)
@@ -36,8 +38,6 @@ Public Class DeductionLoanTests
         Check.Equal("الحوافز", g.Text)
 
         g.xtype = 1
-        g.Activate()
-        g.put_d()
         g.DG1.Rows(0).Selected = True
         Dialogs.OnOpen(Of over2)(Sub(d)
                                      Check.Equal("25", d.TextBox4.Text)

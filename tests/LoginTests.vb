@@ -14,6 +14,14 @@ Public Class LoginTests
         Check.Equal("كلمة المرور غير صحيحة", Dialogs.Shown.Last())
         Check.True(f.Visible, "the login stays open")
         Check.True(f.text1.Focused, "the password box has the focus again")
+        ' A click on OK with the focus in the box: the box's LostFocus checks, and the click
+        ' checks again while that message is open.
+        f.BeginInvoke(Sub() Press(f.cmd_ok))
+        f.cmd_ok.Focus()
+        Dialogs.Pump()
+        Check.Equal(3, Dialogs.Shown.Count)
+        Check.True(f.Visible, "the login stays open")
+        Check.Equal(Forms.User_data1.TextBox3.MaxLength, f.text1.MaxLength, "a user's password fits the login's box")
         f.text1.Text = "4321"
         f.cmd_ok.Focus()
         Dialogs.Pump()
