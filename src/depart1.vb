@@ -1,7 +1,7 @@
 Imports ADODB
 ''' <summary>
 ''' The departments: a code and a name each, in the table depart. List, add, rename, delete; an
-''' empty or repeated name is refused. jop1 keeps the job titles the same way in the table jop.
+''' empty name is refused. jop1 keeps the job titles the same way in the table jop.
 ''' </summary>
 Public Class depart1
     Protected xtable As String = "depart"
@@ -28,17 +28,10 @@ Public Class depart1
         TextBox1.Text = ""
     End Sub
 
-    ''' <summary>Refuses an empty name, or one that another row than xcode already has.</summary>
-    Private Function bad_name(ByVal xcode As Integer) As Boolean
-        Dim rs As New Recordset
-        If Trim(TextBox1.Text) = "" Then
-            MsgBox("يجب كتابة الاسم", , xapp)
-            Return True
-        End If
-        rs.Open(CreateCommand("select * from " & xtable & " where name = ? and code <> ?", Trim(TextBox1.Text), CDbl(xcode)))
-        bad_name = rs.RecordCount > 0
-        rs.Close()
-        If bad_name Then MsgBox("هذا الاسم موجود من قبل", , xapp)
+    ''' <summary>Refuses an empty name.</summary>
+    Private Function bad_name() As Boolean
+        If Trim(TextBox1.Text) = "" Then MsgBox("يجب كتابة الاسم", , xapp)
+        Return Trim(TextBox1.Text) = ""
     End Function
 
     Private Function sel_code() As Integer
@@ -53,7 +46,7 @@ Public Class depart1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim rs As New Recordset
         Dim xcode As Integer
-        If bad_name(0) Then Exit Sub
+        If bad_name() Then Exit Sub
         rs.Open("select max(code) as last_ from " & xtable, db)
         xcode = IIf(IsDBNull(rs.Fields("last_").Value), 0, rs.Fields("last_").Value) + 1
         rs.Close()
@@ -70,7 +63,7 @@ Public Class depart1
         Dim rs As New Recordset
         Dim xcode As Integer = sel_code()
         If xcode = 0 Then Exit Sub
-        If bad_name(xcode) Then Exit Sub
+        If bad_name() Then Exit Sub
         rs.Open(CreateCommand("select * from " & xtable & " where code = ?", CDbl(xcode)), , 2, 3)
         rs.Fields("name").Value = Trim(TextBox1.Text)
         rs.Update()

@@ -44,8 +44,6 @@ Partial Class emp_data1
         Me.TextBox7 = New System.Windows.Forms.TextBox
         Me.Label12 = New System.Windows.Forms.Label
         Me.TextBox8 = New System.Windows.Forms.TextBox
-        Me.Label13 = New System.Windows.Forms.Label
-        Me.TextBox9 = New System.Windows.Forms.TextBox
         Me.Button1 = New System.Windows.Forms.Button
         Me.Button2 = New System.Windows.Forms.Button
         Me.Button3 = New System.Windows.Forms.Button
@@ -314,25 +312,6 @@ Partial Class emp_data1
         Me.TextBox8.Size = New System.Drawing.Size(80, 24)
         Me.TextBox8.TabIndex = 24
         '
-        'Label13
-        '
-        Me.Label13.BackColor = System.Drawing.Color.DeepSkyBlue
-        Me.Label13.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
-        Me.Label13.Location = New System.Drawing.Point(400, 132)
-        Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(130, 23)
-        Me.Label13.TabIndex = 25
-        Me.Label13.Text = "البريد"
-        '
-        'TextBox9
-        '
-        Me.TextBox9.BackColor = System.Drawing.Color.WhiteSmoke
-        Me.TextBox9.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
-        Me.TextBox9.Location = New System.Drawing.Point(536, 132)
-        Me.TextBox9.Name = "TextBox9"
-        Me.TextBox9.Size = New System.Drawing.Size(200, 24)
-        Me.TextBox9.TabIndex = 26
-        '
         'Button1
         '
         Me.Button1.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
@@ -506,8 +485,6 @@ Partial Class emp_data1
         Me.Controls.Add(Me.Button3)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)
-        Me.Controls.Add(Me.TextBox9)
-        Me.Controls.Add(Me.Label13)
         Me.Controls.Add(Me.TextBox8)
         Me.Controls.Add(Me.Label12)
         Me.Controls.Add(Me.TextBox7)
@@ -571,8 +548,6 @@ Partial Class emp_data1
     Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
-    Friend WithEvents Label13 As System.Windows.Forms.Label
-    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button

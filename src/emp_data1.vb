@@ -57,7 +57,7 @@ Public Class emp_data1
         rs.Close()
         TextBox1.ReadOnly = False
         TextBox2.Text = "" : TextBox3.Text = "0" : TextBox4.Text = "0" : TextBox5.Text = "30" : TextBox6.Text = "0"
-        TextBox7.Text = "1" : TextBox8.Text = "0" : TextBox9.Text = "" : TextBox10.Text = ""
+        TextBox7.Text = "1" : TextBox8.Text = "0" : TextBox10.Text = ""
         CheckBox1.Checked = False
         D1.Value = New Date(1900, 1, 1, 8, 0, 0)
         ComboBox1.SelectedIndex = 0 : ComboBox2.SelectedIndex = 0 : ComboBox3.SelectedIndex = 0
@@ -83,7 +83,6 @@ Public Class emp_data1
             ComboBox3.SelectedIndex = Val(IIf(IsDBNull(rs.Fields("vac_day3").Value), 0, rs.Fields("vac_day3").Value))
             TextBox7.Text = IIf(IsDBNull(rs.Fields("lat_fact").Value), 1, rs.Fields("lat_fact").Value)
             TextBox8.Text = IIf(IsDBNull(rs.Fields("ins_val").Value), 0, rs.Fields("ins_val").Value)
-            TextBox9.Text = IIf(IsDBNull(rs.Fields("emp_mail").Value), "", rs.Fields("emp_mail").Value)
         End If
         rs.Close()
         put_prd()
@@ -140,7 +139,6 @@ Public Class emp_data1
         rs.Fields("vac_day3").Value = CStr(ComboBox3.SelectedIndex)
         rs.Fields("lat_fact").Value = Val(TextBox7.Text)
         rs.Fields("ins_val").Value = Val(TextBox8.Text)
-        rs.Fields("emp_mail").Value = Trim(TextBox9.Text)
         rs.Update()
         rs.Close()
         xnew = False

@@ -5,7 +5,6 @@
 Public Class maint_src
 
     Private Sub maint_src_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ygo = False
         TextBox1.Text = ""
     End Sub
 

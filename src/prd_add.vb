@@ -1,7 +1,7 @@
 Imports ADODB
 ''' <summary>
 ''' Adds an accounting period to calc_period (the next calc_period_id and a name) and leaves it
-''' chosen in export's ComboBox4. An empty or repeated name is refused.
+''' chosen in export's ComboBox4. An empty name is refused.
 ''' </summary>
 Public Class prd_add
 
@@ -16,13 +16,6 @@ Public Class prd_add
             MsgBox("يجب كتابة اسم فترة الحساب", , xapp)
             Exit Sub
         End If
-        rs.Open(CreateCommand("select * from calc_period where calc_period_name = ?", Trim(TextBox1.Text)))
-        If rs.RecordCount > 0 Then
-            rs.Close()
-            MsgBox("هذه الفترة موجوده من قبل", , xapp)
-            Exit Sub
-        End If
-        rs.Close()
         rs.Open("select max(calc_period_id) as last_ from calc_period", db)
         xcode = IIf(IsDBNull(rs.Fields("last_").Value), 0, rs.Fields("last_").Value) + 1
         rs.Close()

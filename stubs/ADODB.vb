@@ -11,18 +11,12 @@ Namespace Global.ADODB
 
     Public Enum CursorTypeEnum
         adOpenUnspecified = -1
-        adOpenForwardOnly = 0
-        adOpenKeyset = 1
         adOpenDynamic = 2
-        adOpenStatic = 3
     End Enum
 
     Public Enum LockTypeEnum
         adLockUnspecified = -1
-        adLockReadOnly = 1
-        adLockPessimistic = 2
         adLockOptimistic = 3
-        adLockBatchOptimistic = 4
     End Enum
 
     Public Enum CursorLocationEnum
@@ -79,19 +73,13 @@ Namespace Global.ADODB
             If Conn IsNot Nothing Then Conn.Close()
         End Sub
 
-        Public Function Execute(ByVal CommandText As String) As Recordset
+        Public Sub Execute(ByVal CommandText As String)
             Dim sql = SqlDialect.Rewrite(CommandText)
-            If sql = "" Then Return Nothing
-            If SqlDialect.IsQuery(sql) Then
-                Dim rs As New Recordset
-                rs.Load(Me, sql, Nothing)
-                Return rs
-            End If
+            If sql = "" Then Return
             Using c As New NpgsqlCommand(sql, Conn)
                 c.ExecuteNonQuery()
             End Using
-            Return Nothing
-        End Function
+        End Sub
 
         Friend Function Reader(ByVal sql As String, ByVal params As IEnumerable(Of Object)) As NpgsqlCommand
             Dim c As New NpgsqlCommand(sql, Conn)
@@ -107,7 +95,6 @@ Namespace Global.ADODB
     End Class
 
     Public Class Parameter
-        Public Name As String
         Public Type As DataTypeEnum
         Public Value As Object
     End Class
@@ -126,7 +113,7 @@ Namespace Global.ADODB
         Public ReadOnly Parameters As New Parameters
 
         Public Function CreateParameter(ByVal Name As String, ByVal Type As DataTypeEnum, ByVal Direction As ParameterDirectionEnum, ByVal Size As Integer, ByVal Value As Object) As Parameter
-            Return New Parameter With {.Name = Name, .Type = Type, .Value = Value}
+            Return New Parameter With {.Type = Type, .Value = Value}
         End Function
 
         Friend Function Values() As List(Of Object)
@@ -139,18 +126,11 @@ Namespace Global.ADODB
             Return l
         End Function
 
-        Public Function Execute() As Recordset
-            Dim sql = SqlDialect.Rewrite(CommandText)
-            If SqlDialect.IsQuery(sql) Then
-                Dim rs As New Recordset
-                rs.Load(ActiveConnection, sql, Values())
-                Return rs
-            End If
-            Using c = ActiveConnection.Reader(sql, Values())
+        Public Sub Execute()
+            Using c = ActiveConnection.Reader(SqlDialect.Rewrite(CommandText), Values())
                 c.ExecuteNonQuery()
             End Using
-            Return Nothing
-        End Function
+        End Sub
     End Class
 
     Friend Class UntypedText
@@ -169,12 +149,6 @@ Namespace Global.ADODB
             rs = owner
             index = i
         End Sub
-
-        Public ReadOnly Property Name As String
-            Get
-                Return rs.Names(index)
-            End Get
-        End Property
 
         Public Property Value As Object
             Get
@@ -304,12 +278,6 @@ Namespace Global.ADODB
         Public ReadOnly Property EOF As Boolean
             Get
                 Return pos >= rows.Count
-            End Get
-        End Property
-
-        Public ReadOnly Property BOF As Boolean
-            Get
-                Return pos < 0 OrElse rows.Count = 0
             End Get
         End Property
 
@@ -472,10 +440,8 @@ Namespace Global.ADODB
 
     ''' <summary>Turns the program's SQL Server dialect into PostgreSQL's.</summary>
     Friend Module SqlDialect
-        Private ReadOnly TypeNames As String() = {"int", "nvarchar", "varchar", "datetime", "real", "float", "bit", "nchar", "char", "ntext", "text", "money"}
-
         Friend Function IsQuery(ByVal sql As String) As Boolean
-            Return Regex.IsMatch(sql, "^\s*\(?\s*(select|with)\b", RegexOptions.IgnoreCase)
+            Return Regex.IsMatch(sql, "^\s*select\b", RegexOptions.IgnoreCase)
         End Function
 
         Friend Function Bind(ByVal name As String, ByVal v As Object) As NpgsqlParameter
@@ -526,7 +492,7 @@ Namespace Global.ADODB
             Dim n = 0
             Dim ddl = Regex.IsMatch(sql, "^\s*(create|alter)\s+table\b", RegexOptions.IgnoreCase)
             sql = OutsideQuotes(sql, Function(s)
-                                         s = Regex.Replace(s, "\[(\w+)\]", Function(m) If(Array.IndexOf(TypeNames, m.Groups(1).Value.ToLowerInvariant()) >= 0, m.Groups(1).Value, """" & m.Groups(1).Value.ToLowerInvariant() & """"))
+                                         s = Regex.Replace(s, "\[(\w+)\]", Function(m) """" & m.Groups(1).Value.ToLowerInvariant() & """")
                                          s = Regex.Replace(s, "\bisnull\s*\(", "coalesce(", RegexOptions.IgnoreCase)
                                          s = Regex.Replace(s, "\bconvert\s*\(\s*n?varchar\s*(\(\s*\d+\s*\))?\s*,\s*([^,()]+?)\s*,\s*111\s*\)", "to_char($2, 'YYYY/MM/DD')", RegexOptions.IgnoreCase)
                                          s = Regex.Replace(s, "\bconvert\s*\(\s*date\s*,\s*([^()]+?)\s*\)", "cast($1 as date)", RegexOptions.IgnoreCase)
@@ -537,14 +503,8 @@ Namespace Global.ADODB
                                                                     End Function)
                                          If ddl Then
                                              s = Regex.Replace(s, "\bnvarchar\b", "varchar", RegexOptions.IgnoreCase)
-                                             s = Regex.Replace(s, "\bnchar\b", "char", RegexOptions.IgnoreCase)
-                                             s = Regex.Replace(s, "\bntext\b", "text", RegexOptions.IgnoreCase)
                                              s = Regex.Replace(s, "\bdatetime\b", "timestamp", RegexOptions.IgnoreCase)
-                                             s = Regex.Replace(s, "\bbit\b", "smallint", RegexOptions.IgnoreCase)
-                                             s = Regex.Replace(s, "\bmoney\b", "numeric(19,4)", RegexOptions.IgnoreCase)
                                              s = Regex.Replace(s, "\bon\s+""primary""", "", RegexOptions.IgnoreCase)
-                                             s = Regex.Replace(s, "\bcollate\s+\w+", "", RegexOptions.IgnoreCase)
-                                             s = Regex.Replace(s, ",\s*\)", ")")
                                          End If
                                          Return s
                                      End Function)
@@ -553,31 +513,11 @@ Namespace Global.ADODB
             If bare.Success AndAlso Not Regex.IsMatch(StripQuoted(bare.Groups(2).Value), "\bfrom\b", RegexOptions.IgnoreCase) Then
                 sql = bare.Groups(1).Value & "values (" & bare.Groups(2).Value & ")"
             End If
-            Dim alter = Regex.Match(sql, "^(\s*alter\s+table\s+\S+\s+)add\s+(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-            If alter.Success Then
-                sql = alter.Groups(1).Value & String.Join(", ", SplitTop(alter.Groups(2).Value).Select(Function(c) "add " & c))
-            End If
             Return sql
         End Function
 
         Private Function StripQuoted(ByVal s As String) As String
             Return Regex.Replace(s, "'([^']|'')*'", "''")
-        End Function
-
-        ' Splits a column list at the commas that stand outside parentheses.
-        Private Function SplitTop(ByVal s As String) As List(Of String)
-            Dim l As New List(Of String)
-            Dim depth = 0, start = 0
-            For i = 0 To s.Length - 1
-                If s(i) = "("c Then depth += 1
-                If s(i) = ")"c Then depth -= 1
-                If s(i) = ","c AndAlso depth = 0 Then
-                    l.Add(s.Substring(start, i - start).Trim())
-                    start = i + 1
-                End If
-            Next
-            l.Add(s.Substring(start).Trim())
-            Return l
         End Function
     End Module
 End Namespace

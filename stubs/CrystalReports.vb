@@ -146,11 +146,5 @@ Namespace Global.CrystalDecisions.Windows.Forms
                 view.Text = If(value Is Nothing, "", value.ToString())
             End Set
         End Property
-
-        Public ReadOnly Property ReportText As String
-            Get
-                Return view.Text
-            End Get
-        End Property
     End Class
 End Namespace

@@ -52,12 +52,6 @@ Namespace Global.ExcelStandIn
             Items.Insert(0, s)
             Return s
         End Function
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Items.Count
-            End Get
-        End Property
     End Class
 
     Public Class Workbook

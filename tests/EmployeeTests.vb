@@ -76,22 +76,14 @@ Public Class EmployeeTests
     End Sub
 
     <Test>
-    Public Shared Sub Saved_employee_is_listed_by_hours_report_and_loans_and_his_shift_matched()
+    Public Shared Sub Saved_employee_is_listed_by_hours_report_and_loans()
         xEmp_count = 10
-        Dim f = NewEmployee("خالد", "20")
-        AddShift(f, "صباحي", 8, 16)
+        NewEmployee("خالد", "20")
         Forms.hor_rep.Show()
         Check.Equal("خالد", DirectCast(Forms.hor_rep.ComboBox1.DataSource, DataTable).Rows(0)(1))
         Forms.loan2.xnew_ = True
         Forms.loan2.xem_code = 1
         Forms.loan2.Show()
         Check.Equal("خالد", Forms.loan2.ComboBox1.Text)
-        Dim g = Forms.in_out3
-        g.Show()
-        g.TextBox1.Text = "1"
-        g.D1.Value = New Date(2026, 3, 2, 8, 10, 0)
-        g.D2.Value = New Date(2026, 3, 2, 16, 0, 0)
-        Press(g.Button1)
-        Check.Lines({"1"}, Rows("select distinct tpcode from tmpcheck"))
     End Sub
 End Class

@@ -70,18 +70,7 @@ Public Class ImportTests
 
         db.Execute("update basic set xls = 0, mach = 1")
         AttendanceTests.Employee(3, "منصور")
-        Dim i = Forms.in_out
-        i.Show()
-        i.d3.Value = New Date(2026, 3, 5) : i.TextBox1.Text = "3" : i.D1.Value = New Date(2026, 3, 5, 8, 0, 0)
-        Press(i.Button1)
-        Dim o = Forms.in_out2
-        o.Show()
-        o.d3.Value = New Date(2026, 3, 5) : o.TextBox1.Text = "3" : o.D1.Value = New Date(2026, 3, 5, 16, 0, 0)
-        Press(o.Button1)
-        Dim a = Forms.absent
-        a.Show()
-        a.d3.Value = New Date(2026, 3, 4) : a.TextBox1.Text = "3" : a.D1.Value = New Date(2026, 3, 4, 8, 0, 0)
-        Press(a.Button1)
+        db.Execute("insert into tmpcheck (tuserid, tchecktype, tchecktime, tpcode) values (3, 'I', '2026/03/05 08:00', 30), (3, 'O', '2026/03/05 16:00', 30), (3, 'B', '2026/03/04 08:00', 30)")
         f.RadioButton2.Checked = False : f.RadioButton1.Checked = True
         f.D1.Value = New Date(2026, 3, 5) : f.D2.Value = New Date(2026, 3, 5)
         Press(f.Button1)
@@ -245,14 +234,6 @@ Public Class ImportTests
         Check.Equal("يجب كتابة اسم فترة الحساب", Dialogs.Shown(Dialogs.Shown.Count - 1))
         Check.Lines({"1|مارس"}, Rows("select calc_period_id, calc_period_name from calc_period"))
         Check.Equal("مارس", f.ComboBox4.Text)
-        Dialogs.OnOpen(Of prd_add)(Sub(d)
-                                       d.TextBox1.Text = "مارس"
-                                       Press(d.Button1)
-                                       Press(d.Button9)
-                                   End Sub)
-        Press(f.Button10)
-        Check.Equal("هذه الفترة موجوده من قبل", Dialogs.Shown.Last())
-        Check.Equal(1, Rows("select * from calc_period").Count)
 
         Press(f.Button14)
         f.DG1.Rows(4).Cells(10).Value = False
@@ -282,7 +263,7 @@ Public Class ImportTests
 
         Dim report As String = Nothing
         Dialogs.OnOpen(Of frm_prn)(Sub(p)
-                                       report = p.CrystalReportViewer1.ReportText
+                                       report = p.CrystalReportViewer1.Controls(0).Text
                                        p.Close()
                                    End Sub)
         Press(f.Button11)

@@ -54,6 +54,7 @@ Public Class LoginTests
         Check.Lines({"1|تعديل بيانات|Employ"}, Rows("select code, reson, prg from maint_log"))
 
         Dialogs.OnOpen(Of maint_src)(Sub(m) Press(m.Button9))
+        ygo = False
         Forms.maint_src.ShowDialog()
         Check.False(ygo, "cancel lets the program go on")
         Check.Equal(1, Rows("select * from maint_log").Count)

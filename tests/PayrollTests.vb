@@ -89,7 +89,7 @@ Public Class PayrollTests
     Private Shared Function Report(ByVal press As Control) As String
         Dim text As String = Nothing
         Dialogs.OnOpen(Of frm_prn)(Sub(p)
-                                       text = p.CrystalReportViewer1.ReportText
+                                       text = p.CrystalReportViewer1.Controls(0).Text
                                        p.Close()
                                    End Sub)
         Act.Press(press)
