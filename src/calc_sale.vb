@@ -143,7 +143,7 @@ Public Class calc_sale
         Dim v, v1, v_q, n_eT As Single
         Dim updis_f As Double
         Dim d1, d2, f1, f2, e_f1, e_f2, dd1 As Date
-        Dim p_f_dis, p_t_dis, xtx, s_t, e_t, p_in_x, cy_in_t, c_sh_in, c_sh_in_t, updiss As Date
+        Dim p_f_dis, p_t_dis, xtx, s_t, p_in_x, cy_in_t, c_sh_in, c_sh_in_t, updiss As Date
         Dim f_tm, p_ou_time, c_sh_ou, x_t1, x_t2, p_to_x, p_ou_x As Date
         Dim tot3, tot4, tot5, tot6, tot7, tot8, tot9, tot10, tot11, tot12, tot13, tot14, tot15 As Single
         Dim rs, rs2, rsperiod As New ADODB.Recordset
@@ -284,7 +284,6 @@ Public Class calc_sale
                         rs2.Open(" select * from checkinout where userid = " & rs.Fields("em_code").Value & " and p_code = " & rsperiod.Fields("p_code").Value & " and calc_p_id = " & Val(ComboBox2.SelectedValue) & " And  (checktype = 'I' Or checktype = 'O')  order by checktime", db)
                         While Not rs2.EOF
                             s_t = rsperiod.Fields("p_from").Value
-                            e_t = rsperiod.Fields("p_to").Value
                             If rs2.Fields("CHECKTYPE").Value = "I" Then
                                 p_in_x = rs2.Fields("CHECKTIME").Value
                                 cy_in_t = p_in_x.Date

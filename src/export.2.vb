@@ -289,7 +289,7 @@ Partial Public Class export
         write_log("export === 6")
         Dim comp_allow_b, dep_allow_a As Integer
         Dim start_att, time1, time2 As DateTime
-        Dim t1, t2, t3, t4, t5 As DateTime
+        Dim t1, t3, t5 As DateTime
         Dim tdate As DateTime
         Dim p_code As Integer
         Dim irow As Long
@@ -315,7 +315,6 @@ Partial Public Class export
                     time1 = DateAdd(DateInterval.Minute, -comp_allow_b, time1)
                     time2 = DateAdd(DateInterval.Minute, dep_allow_a, time2)
                     t1 = rsr.Fields("CHECKTIME").Value
-                    t2 = New DateTime(1900, 1, 2, t1.Hour, t1.Minute, t1.Second)
                     ' An end before the start means the shift crosses midnight, for example
                     ' 22:00–06:00.
                     If time2 < time1 Then
@@ -328,7 +327,6 @@ Partial Public Class export
                     Else
                         t3 = New DateTime(1900, 1, 1, t1.Hour, t1.Minute, t1.Second)
                     End If
-                    t4 = New DateTime(1900, 1, 1, t1.Hour, t1.Minute, t1.Second)
                     If time2 < time1 Then
                         t5 = New DateTime(1900, 1, 2, time2.Hour, time2.Minute, time2.Second)
                     Else

@@ -22,7 +22,6 @@ Partial Public Class export
         Dim ddd2 As DateTime
         Dim ddd3 As DateTime
         Dim ddd5 As DateTime
-        Dim xfrom As Single
         Dim xc As DateTime
         Dim xrp As Integer
         Dim dd1 As DateTime
@@ -82,7 +81,6 @@ Partial Public Class export
                 Else
                     d4 = New DateTime(ddd.Year, ddd.Month, ddd.Day, dd1.Hour, dd1.Minute, dd1.Second)
                 End If
-                xfrom = d6.Value.Hour + d6.Value.Minute / 60
                 ' Example: for period 08:00–16:00 with both allowances at 1, the window is
                 ' 07:00–17:00, and a 10:00 check matches. For 22:00–06:00 the window is 21:00 to
                 ' 07:00 next day, and a 23:00 check matches. A check after midnight, up to the end
@@ -128,7 +126,7 @@ Partial Public Class export
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' Shows the d6 time as decimal hours, the same value as xfrom; 08:30 gives 8.5.
+        ' Shows the d6 time as decimal hours; 08:30 gives 8.5.
         MsgBox(d6.Value.Hour + (d6.Value.Minute / 60))
     End Sub
 
@@ -149,7 +147,6 @@ Partial Public Class export
         Dim ddd3 As DateTime
         Dim ddd4 As DateTime
         Dim ddd5 As DateTime
-        Dim xfrom As Single
         Dim xc As DateTime
         Dim dd1 As DateTime
 
@@ -201,7 +198,6 @@ Partial Public Class export
                 Else
                     ddd4 = New DateTime(ddd.Year, ddd.Month, ddd.Day, dd1.Hour, dd1.Minute, 0)
                 End If
-                xfrom = d6.Value.Hour + d6.Value.Minute / 60
                 If ddd1 >= IIf(v_to < v_from, IIf(ddd1 > ddd4, ddd2, ddd5), ddd2) And ddd3 <= ddd4 Then
                     p_code = rsp.Fields("p_code").Value
                     Exit For

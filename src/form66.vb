@@ -9,7 +9,6 @@ Imports CrystalDecisions.Shared
 
 Friend Class form66
 	Inherits System.Windows.Forms.Form
-    Dim r2 As ADODB.Recordset
     Dim we_f As Integer
     Private Sub cmd_ok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_ok.Click, text1.LostFocus
 
