@@ -12,6 +12,7 @@ Friend Class form66
     Dim we_f As Integer
     Private Sub cmd_ok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_ok.Click, text1.LostFocus
 
+        If Not Visible Then Exit Sub ' a login that has closed: its box loses the focus as its window goes
         If eventSender.GetType.ToString = "System.Windows.Forms.TextBox" Then
             If Trim(text1.Text) = "" Then
                 cmd_cancel.Focus()

@@ -59,6 +59,18 @@ Friend Module Act
         Invoke(c, "OnValidated")
     End Sub
 
+    ''' <summary>Types keys (SendKeys' codes) into the focused control of the form, as the keyboard
+    ''' does once the user has clicked on the window (X gives the window the input focus). The
+    ''' program's message loop takes them, as it takes a user's keys.</summary>
+    Public Sub Type(ByVal f As Form, ByVal keys As String)
+        Dim flags = Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim swf = GetType(Control).Assembly
+        Dim hwnd = swf.GetType("System.Windows.Forms.Hwnd").GetMethod("ObjectFromHandle", flags Or Reflection.BindingFlags.Public).Invoke(Nothing, {f.Handle})
+        XSetInputFocus(swf.GetType("System.Windows.Forms.XplatUIX11").GetField("DisplayHandle", flags).GetValue(Nothing), hwnd.GetType().GetField("whole_window", flags).GetValue(hwnd), 2, IntPtr.Zero)
+        SendKeys.Send(keys)
+    End Sub
+    Private Declare Function XSetInputFocus Lib "libX11" (ByVal display As IntPtr, ByVal window As IntPtr, ByVal revert_to As Integer, ByVal time As IntPtr) As Integer
+
     Private Sub Invoke(ByVal c As Control, ByVal name As String)
         Try
             GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})

@@ -32,7 +32,8 @@ Public Module Dialogs
     Private ReadOnly files As New List(Of KeyValuePair(Of FileDialog, String))
 
     Private Sub Tick(sender As Object, e As EventArgs) Handles timer.Tick
-        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+        ' Message boxes first: a form's action waits until the box open on it is answered.
+        For Each f In Application.OpenForms.Cast(Of Form)().OrderBy(Function(x) x.GetType().Name <> "MessageBoxForm").ToList()
             If Not f.Visible Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
                 Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)

@@ -41,6 +41,27 @@ Public Class LoginTests
     End Sub
 
     <Test>
+    Public Shared Sub Enter_in_the_password_box_logs_in_on_the_dialog_once()
+        db.Execute("insert into users (code, Name, pass, perm, all_) values (7, 'سعيد', 'q9w8', '" & New String("0"c, 254) & "', 0)")
+        Dialogs.OnOpen(Of form66)(Sub(f)
+                                      f.text1.Text = "zz11"
+                                      Type(f, "{ENTER}")
+                                  End Sub)
+        ' Once the wrong password's message is answered and closed, the right one.
+        Dim right As Action(Of form66) = Nothing
+        right = Sub(f)
+                    If Dialogs.Shown.Count = 0 OrElse Application.OpenForms.Count > 1 Then Dialogs.OnOpen(right) : Return
+                    Check.True(f.Visible AndAlso f.text1.Focused, "a wrong password leaves the login open, in the box")
+                    f.text1.Text = "q9w8"
+                    Type(f, "{ENTER}")
+                End Sub
+        Dialogs.OnOpen(right)
+        Forms.form66.ShowDialog()
+        Check.Lines({"كلمة المرور غير صحيحة"}, Dialogs.Shown)
+        Check.Equal("سعيد", xuser)
+    End Sub
+
+    <Test>
     Public Shared Sub Maintenance_entry_records_its_reason_and_cancel_records_nothing()
         Tprg_ = "Employ"
         Dialogs.OnOpen(Of maint_src)(Sub(m)
