@@ -164,11 +164,11 @@ chk_done:
         Dim cx1 As Integer = FreeFile()
         Dim f1 = My.Application.Info.DirectoryPath.ToString + "\ver.txt"
 
-        FileOpen(ii, My.Application.Info.DirectoryPath.ToString + "\ver.txt", OpenMode.Random, , , Len(d))
+        FileOpen(cx1, My.Application.Info.DirectoryPath.ToString + "\ver.txt", OpenMode.Random, , , Len(d))
 
-        FileGet(ii, d)
+        FileGet(cx1, d)
 
-        FileClose(ii)
+        FileClose(cx1)
 
         cr_upt = d.xver
         Dim xret As xret = New xret

@@ -43,7 +43,7 @@ Public cnn As SqlConnection
     Public RR_adm As Integer
     Public xsqldata, xsqlserver, cD_cOde As String
     Public Ypc_cOde, Yc_cOde, sys_counter, stp_counter, up_data_counter, ch_cOde, yWdr_code As Integer
-    Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal milliseconds As Long)
+    Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal milliseconds As Integer)
     Public Const KL_NAMELENGTH As Integer = 9
     Public Const KLF_ACTIVATE As Integer = 1
     Declare Function GetSystemDefaultLCID Lib "kernel32" () As Integer
@@ -189,7 +189,7 @@ Public cnn As SqlConnection
         get_time = tot
     End Function
     Public Function totime(ByVal xval As Single) As Date
-        totime = TimeSerial(xval / 24, (xval - (xval / 24)) / 60, 0)
+        totime = TimeSerial(Int(xval), (xval - Int(xval)) * 60, 0)
     End Function
     Public Sub write_log(ByVal msg As String)
 
@@ -716,11 +716,11 @@ rer2:
             ("SELECT * FROM Win32_NetworkAdapterConfiguration WHERE IPEnabled = 'True'")
 
             For Each objItem In colItems
-                write_log("get_pc_ip --- " & objItem.MACAddress(0))
-                If (objItem.MACAddress(0)) = Trim(xmac) Then
+                write_log("get_pc_ip --- " & objItem.MACAddress)
+                If (objItem.MACAddress) = Trim(xmac) Then
                     yip = objItem.IpAddress(0)
                     write_log("get_ip --- " & yip)
-                    write_log("get_ip --- " & objItem.MACAddress(0))
+                    write_log("get_ip --- " & objItem.MACAddress)
                 End If
             Next
             objWMIService = Nothing

@@ -33,16 +33,16 @@ Public Class basic
             ' The field holds hours, possibly fractional. It is turned into minutes on a fixed
             ' base date so the HH:mm picker shows it as a time of day, e.g. 1.5 → 90 minutes →
             ' 01:30.
-            dateValue = DateAdd(DateInterval.Minute, .Fields("com_allow_b").Value * 60, dateValue)
+            dateValue = DateAdd(DateInterval.Minute, IIf(IsDBNull(.Fields("com_allow_b").Value), 0, .Fields("com_allow_b").Value) * 60, dateValue)
             D1.Value = dateValue
             dateValue = #1/1/1899#
-            dateValue = DateAdd(DateInterval.Minute, .Fields("com_allow_a").Value * 60, dateValue)
+            dateValue = DateAdd(DateInterval.Minute, IIf(IsDBNull(.Fields("com_allow_a").Value), 0, .Fields("com_allow_a").Value) * 60, dateValue)
             D2.Value = dateValue
             dateValue = #1/1/1899#
-            dateValue = DateAdd(DateInterval.Minute, .Fields("dep_allow_b").Value * 60, dateValue)
+            dateValue = DateAdd(DateInterval.Minute, IIf(IsDBNull(.Fields("dep_allow_b").Value), 0, .Fields("dep_allow_b").Value) * 60, dateValue)
             D3.Value = dateValue
             dateValue = #1/1/1899#
-            dateValue = DateAdd(DateInterval.Minute, .Fields("dep_allow_a").Value * 60, dateValue)
+            dateValue = DateAdd(DateInterval.Minute, IIf(IsDBNull(.Fields("dep_allow_a").Value), 0, .Fields("dep_allow_a").Value) * 60, dateValue)
             D4.Value = dateValue
             TextBox8.Text = IIf(IsDBNull(.Fields("fn_p").Value), 1, .Fields("fn_p").Value)
             TextBox6.Text = IIf(IsDBNull(.Fields("oabs").Value), 1, .Fields("oabs").Value)
@@ -86,7 +86,7 @@ Public Class basic
             row(1) = IIf(IsDBNull(bf.Fields("i_p4").Value), 0, bf.Fields("i_p4").Value) & "." & IIf(IsDBNull(bf.Fields("i_p3").Value), 0, bf.Fields("i_p3").Value) & "." & IIf(IsDBNull(bf.Fields("i_p2").Value), 0, bf.Fields("i_p2").Value) & "." & IIf(IsDBNull(bf.Fields("i_p1").Value), 0, bf.Fields("i_p1").Value)
             ' dvtype stores the combo's SelectedIndex, so 0 or null maps to the first type and any
             ' other value to Color.
-            row(2) = IIf(IsDBNull(bf.Fields("dvtype").Value), "Black/Wight", IIf(bf.Fields("dvtype").Value = 0, "Black/Wight", "Color"))
+            row(2) = IIf(IIf(IsDBNull(bf.Fields("dvtype").Value), 0, bf.Fields("dvtype").Value) = 0, "Black/Wight", "Color")
             row(3) = IIf(IsDBNull(bf.Fields("xport").Value), "", bf.Fields("xport").Value)
             row(4) = IIf(IsDBNull(bf.Fields("chkinvar").Value), "", bf.Fields("chkinvar").Value)
             row(5) = IIf(IsDBNull(bf.Fields("chkoutvar").Value), "", bf.Fields("chkoutvar").Value)
@@ -158,10 +158,9 @@ Public Class basic
         Dim AnsR As Integer
         AnsR = MsgBox("سوف يتم حذف الجهاز هل تريد الاستمرار ؟", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, xapp)
         ' MsgBox returns 6 for Yes, which equals DialogResult.Yes.
-        If AnsR = DialogResult.Yes Then
+        If AnsR = DialogResult.Yes And DG1.SelectedCells.Count > 0 Then
             Dim GD As New ADODB.Recordset
-            ' Expects a selected cell in DG1. Every DevicesP row with the selected row's four
-            ' octets is removed.
+            ' Every DevicesP row with the selected row's four octets is removed.
             db.Execute("DELETE From DevicesP WHERE (i_p1 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(6).Value.ToString) & "') AND (i_p2 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(7).Value.ToString) & "') AND (i_p3 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(8).Value.ToString) & "') AND (i_p4 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(9).Value.ToString) & "')")
         End If
         ' Runs even when the user answers No, so the grid is reloaded either way.

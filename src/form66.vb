@@ -105,6 +105,7 @@ Friend Class form66
         xport = IIf(IsDBNull(r2.Fields("xport").Value) = True, 0, r2.Fields("xport").Value)
         xinvar = IIf(IsDBNull(r2.Fields("chkinvar").Value) = True, "I", r2.Fields("chkinvar").Value)
         xoutvar = IIf(IsDBNull(r2.Fields("chkoutvar").Value) = True, "O", r2.Fields("chkoutvar").Value)
+        r2.Close()
         Me.Close()
     End Sub
     Private Sub cmd_cancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_cancel.Click

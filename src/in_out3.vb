@@ -159,6 +159,7 @@ Public Class in_out3
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Deletes every record, of both types, for the employee in the row of the first selected
         ' cell on the d3 date.
+        If DG1.SelectedCells.Count = 0 Then Exit Sub
         db.Execute("DELETE From tmpcheck   WHERE (tuserid = ' " & Replace("" & DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(0).Value, "'", "''") & " ') and convert(date,[tCHECKTIME])  ='" & d3.Value.Date & "'")
         put_d()
     End Sub

@@ -270,6 +270,7 @@ Public Class loan2
                 oDTP.Location = New Point(oRect.X, oRect.Y)
                 oDTP.Value = Dg2.CurrentCell.Value
                 oDTP.Visible = True
+                RemoveHandler oDTP.ValueChanged, AddressOf Me.oDTP_ValueChanged
                 AddHandler oDTP.ValueChanged, AddressOf Me.oDTP_ValueChanged
 
         End Select

@@ -74,12 +74,12 @@ Public Class over2
         If xnew = False Then
             rs.Open("select * from emp_data where em_code = " & xem_code, db, 2, 3)
             xhour = get_time(rs.Fields("hpday").Value) * 24
-            ' In edit mode xsal holds em_salary as stored, not the derived rate, until TextBox1 is
-            ' validated again.
+            ' Replaced by the derived rate once TextBox1 below is validated.
             xsal = rs.Fields("em_salary").Value
             rs.Close()
             rs1.Open("select * from sub_ext where type1 = " & xtype & " and em_code = " & xem_code & " and date = '" & ydate & "' and rec_no = " & xser, db, 2, 3)
             TextBox1.Text = rs1.Fields("em_code").Value
+            TextBox1_Validated(TextBox1, EventArgs.Empty)
             TextBox4.Text = rs1.Fields("aml").Value
             TextBox5.Text = IIf(IsDBNull(rs1.Fields("note").Value) = True, "", rs1.Fields("note").Value)
             D1.Value = rs1.Fields("Date").Value
@@ -98,6 +98,7 @@ Public Class over2
                 RadioButton1.Checked = True
                 RadioButton2.Checked = False
             End If
+            rs1.Close()
         Else
         End If
     End Sub
@@ -184,6 +185,7 @@ Public Class over2
             .Fields("note").Value = TextBox5.Text
             .Fields("rec_no").Value = xser
             .Update()
+            .Close()
         End With
         ' The list is refreshed before the dialog closes.
         over1.put_d()

@@ -61,5 +61,7 @@ Public Class AttendanceTests
         f.DG1.Rows(0).Selected = True
         Press(f.Button2)
         Check.Equal(0, Rows("select * from tmpcheck").Count)
+        Press(f.Button2)
+        Check.Equal(0, f.DG1.Rows.Count, "a delete on the empty grid")
     End Sub
 End Class

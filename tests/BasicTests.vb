@@ -28,10 +28,14 @@ Public Class BasicTests
         Press(f.Button2)
         Check.Equal(0, Rows("select * from DevicesP").Count)
         Check.Equal(0, f.DG1.Rows.Count)
+        Press(f.Button2)
+        Check.Equal(0, f.DG1.Rows.Count, "a delete on the empty grid")
     End Sub
 
     <Test>
     Public Shared Sub Settings_saved_and_read_back()
+        db.Execute("update basic set com_allow_a = null")
+        db.Execute("insert into DevicesP (i_p1, i_p2, i_p3, i_p4) values ('5', '0', '0', '10')")
         Dim f = Forms.basic
         f.Show()
         f.TextBox1.Text = "شركة النور" : f.TextBox4.Text = "1.5" : f.TextBox5.Text = "2" : f.TextBox9.Text = "3"
@@ -44,6 +48,8 @@ Public Class BasicTests
         Check.Equal("شركة النور", g.TextBox1.Text)
         Check.Equal("1.5", g.TextBox4.Text)
         Check.Equal(New TimeSpan(0, 30, 0), g.D1.Value.TimeOfDay)
+        Check.Equal(New TimeSpan(0, 0, 0), g.D2.Value.TimeOfDay)
+        Check.Equal("Black/Wight", g.DG1.Rows(0).Cells(2).Value, "a device of no type")
         Check.True(g.CheckBox4.Checked AndAlso g.CheckBox1.Checked AndAlso Not g.CheckBox5.Checked, "the ticks read back")
     End Sub
 End Class

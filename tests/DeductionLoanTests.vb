@@ -39,14 +39,19 @@ Public Class DeductionLoanTests
 
         g.xtype = 1
         g.DG1.Rows(0).Selected = True
+        Dim shown As TimeSpan, amount = ""
         Dialogs.OnOpen(Of over2)(Sub(d)
                                      Check.Equal("25", d.TextBox4.Text)
-                                     Leave(d.TextBox1)
+                                     shown = d.D2.Value.TimeOfDay
                                      d.D2.Value = New Date(1900, 1, 1, 3, 0, 0)
                                      Leave(d.D2)
+                                     amount = d.TextBox4.Text
+                                     Leave(d.TextBox1)
                                      Press(d.Button6)
                                  End Sub)
         Press(g.Button2)
+        Check.Equal(New TimeSpan(2, 0, 0), shown)
+        Check.Equal("37.50", amount, "the hourly rate, the code not validated again")
         Check.Lines({"1|37.5|3|1"}, Rows("select em_code, aml, val_time, rec_no from sub_ext where type1 = 1"))
         g.DG1.Rows(0).Selected = True
         Press(g.Button3)
