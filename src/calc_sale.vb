@@ -219,7 +219,7 @@ Public Class calc_sale
                 pp1 = rs.Fields("em_code").Value
                 ' Hours per day come from the hour part of hpday. Minutes are dropped, so 07:30
                 ' gives 7.
-                sAIN = IIf(IsDBNull(rs.Fields("hpday").Value), 1, rs.Fields("hpday").Value).hour
+                sAIN = IIf(IsDBNull(rs.Fields("hpday").Value), #1:00:00 AM#, rs.Fields("hpday").Value).hour
                 ' e_f1 and e_f2 are this employee's own first and last punch. They bound the loan
                 ' sum for daily staff and the deduction sum for hourly staff.
                 rsper.Open("select * from checkinout where userid = " & rs.Fields("em_code").Value & " and  calc_p_id = " & Val(ComboBox2.SelectedValue) & " order by checktime", db)
@@ -246,7 +246,7 @@ Public Class calc_sale
                     n_sal = IIf(IsDBNull(rs.Fields("em_salary").Value), 0, rs.Fields("em_salary").Value)
                     ' A missing day count defaults to 30.
                     n_dd = IIf(IsDBNull(rs.Fields("dcount").Value), 30, rs.Fields("dcount").Value)
-                    sAIN = IIf(IsDBNull(rs.Fields("hpday").Value), 1, rs.Fields("hpday").Value).hour
+                    sAIN = IIf(IsDBNull(rs.Fields("hpday").Value), #1:00:00 AM#, rs.Fields("hpday").Value).hour
                     If sAIN = 0 Then
                         f_hr = 1
                     Else
@@ -527,20 +527,22 @@ Public Class calc_sale
                     n_sal = IIf(IsDBNull(rs.Fields("em_salary").Value), 0, rs.Fields("em_salary").Value)
                     ins_v = IIf(IsDBNull(rs.Fields("ins_val").Value), 0, rs.Fields("ins_val").Value)
 
-                    ' Hours worked by hourly staff pair every Out with the last In before it,
-                    ' whatever the shift, and leave out repeat = 10 rows. Example: In 08:00 and
-                    ' Out 12:30 adds 4.5.
+                    ' Hours worked by hourly staff pair every Out with the open In before it,
+                    ' whatever the shift, and leave out repeat = 10 rows; an Out with no open In
+                    ' adds nothing. Example: In 08:00 and Out 12:30 adds 4.5.
                     rs2.Open(" select * from checkinout where userid = " & rs.Fields("em_code").Value & " and calc_p_id = " & Val(ComboBox2.SelectedValue) & " And isnull(repeat,0) <> 10 and (checktype = 'I' Or checktype = 'O')  order by checktime", db)
                     Dim tot_n As Single = 0
+                    p_f_dis = Nothing
                     While Not rs2.EOF
                         If rs2.Fields("CHECKTYPE").Value = "I" Then
                             p_f_dis = rs2.Fields("CHECKTIME").Value
-                        Else
+                        ElseIf p_f_dis <> Nothing Then
                             x_t1 = CDate(rs2.Fields("CHECKTIME").Value)
                             x_t2 = New Date(p_f_dis.Year, p_f_dis.Month, p_f_dis.Day, p_f_dis.Hour, p_f_dis.Minute, 0)
                             p_ou_x = New Date(d1.Year, d1.Month, p_f_dis.Day, p_f_dis.Hour, p_f_dis.Minute, 0)
                             tot_ff = DateDiff(DateInterval.Minute, x_t2, x_t1) / 60
                             tot_n += DateDiff(DateInterval.Minute, x_t2, x_t1) / 60
+                            p_f_dis = Nothing
 
                         End If
                         rs2.MoveNext()
@@ -761,7 +763,7 @@ Public Class calc_sale
                     allowP = IIf(IsDBNull(rs_in.Fields("allowP_h").Value), 0, rs_in.Fields("allowP_h").Value)
                     n_sal = IIf(IsDBNull(rs_in.Fields("em_salary").Value), 0, rs_in.Fields("em_salary").Value)
                     n_dd = IIf(IsDBNull(rs_in.Fields("dcount").Value), 30, rs_in.Fields("dcount").Value)
-                    sAIN = IIf(IsDBNull(rs_in.Fields("hpday").Value), 1, rs_in.Fields("hpday").Value).hour
+                    sAIN = IIf(IsDBNull(rs_in.Fields("hpday").Value), #1:00:00 AM#, rs_in.Fields("hpday").Value).hour
                     f_hr = n_sal / n_dd / sAIN
                     n_dd1 = CInt(DateDiff("d", time1, r2) + 1)
                     n_dd_cp = n_sal / n_dd * n_dd1
@@ -784,6 +786,7 @@ Public Class calc_sale
 
                         While Not rs2.EOF
                             If rs2.Fields("CHECKTYPE").Value = "I" Then
+                                v2 = 0
                                 p_in_xr = rs2.Fields("CHECKTIME").Value
                                 c_sh_in = New Date(tt.Year, tt.Month, tt.Day, p_in_xr.Hour, p_in_xr.Minute, 0)
                                 c_sh_in_t = New Date(time2.Year, time2.Month, time2.Day, p_f_dis.Hour, p_f_dis.Minute, 0)
@@ -840,7 +843,7 @@ Public Class calc_sale
                                 rs.AddNew()
                                 rs.Fields("Date").Value = Format(rs2.Fields("CHECKTIME").Value, "yyyy/MM/dd")
                                 rs.Fields("in_h").Value = Format(rs2.Fields("CHECKTIME").Value, "hh:mm tt")
-                                lat_t = New Date(1899, 1, 1, CInt(Int(n_eT)), CInt((n_eT - Int(n_eT)) * 60), 0)
+                                lat_t = New Date(1899, 1, 1, CInt(Int(Math.Abs(n_eT) Mod 24)), CInt((Math.Abs(n_eT) - Int(Math.Abs(n_eT))) * 60), 0)
                                 rs.Fields("lat_p").Value = Format(lat_t, "HH:mm")
                                 rs.Fields("lat_dis").Value = v2
                                 rs.Fields("per_n").Value = p_name_xz
@@ -911,6 +914,7 @@ Public Class calc_sale
                     End While
                     rs3.Close()
                 End If
+                rs_in.Close()
                 xnm = "اسم العامل : " & DG1.Rows(kk).Cells(1).Value.ToString
                 frm_prn.xtype = 4
                 frm_prn.ShowDialog()
@@ -920,7 +924,7 @@ Public Class calc_sale
     End Sub
 
     ''' <summary>
-    ''' Writes grid columns 0–13, totals row included, to a workbook named after the period in
+    ''' Writes grid columns 0–15, totals row included, to a workbook named after the period in
     ''' excel_report next to the executable.
     ''' </summary>
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
@@ -981,12 +985,14 @@ Public Class calc_sale
         xsheet.Cells(row, 10) = "غ ب اذن"
         xsheet.Cells(row, 11) = "خصومات"
         xsheet.Cells(row, 12) = "خ.راحه"
-        xsheet.Cells(row, 13) = "ا مستقطع"
-        xsheet.Cells(row, 14) = "صافي"
+        xsheet.Cells(row, 13) = "سلف"
+        xsheet.Cells(row, 14) = "ا مستقطع"
+        xsheet.Cells(row, 15) = "تأمين"
+        xsheet.Cells(row, 16) = "صافي"
         row = row + 1
         For I As Integer = 0 To DG1.Rows.Count - 1
             ww = 1
-            For j As Integer = 0 To 13
+            For j As Integer = 0 To 15
                 xsheet.Cells(row, ww) = DG1.Rows(I).Cells(j).Value
                 ww = ww + 1
             Next
@@ -997,6 +1003,7 @@ Public Class calc_sale
         xBook.Close(SaveChanges:=True)
 
         EX.Quit()
+        System.Threading.Thread.CurrentThread.CurrentCulture = oldCI
         MsgBox("تم تصدير الملف الي ملف اكسيل باسم " & file_n)
 
     End Sub
@@ -1215,6 +1222,7 @@ Public Class calc_sale
                     .Fields("r").Value = 15
 
                     .Update()
+                    .Close()
                 End With
             End If
 

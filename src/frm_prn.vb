@@ -322,4 +322,9 @@ Public Class frm_prn
         End Select
 
     End Sub
+
+    Private Sub frm_prn_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The loaded report is released when the window closes.
+        If CrystalReportViewer1.ReportSource IsNot Nothing Then CType(CrystalReportViewer1.ReportSource, ReportDocument).Close()
+    End Sub
 End Class

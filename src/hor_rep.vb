@@ -46,14 +46,13 @@ Public Class hor_rep
         End While
         xrs.Close()
 
-        ' No employee is selected at start, so calc_hr exits on empty text until the user picks
-        ' one.
+        ' No employee is selected at start, so calc_hr exits until the user picks one.
         ComboBox1.SelectedIndex = -1
         ComboBox1.Text = ""
     End Sub
 
     Sub calc_hr()
-        If ComboBox1.Text = "" Then Exit Sub
+        If ComboBox1.SelectedIndex = -1 Then Exit Sub
         Dim xrs As New ADODB.Recordset
         Dim xc As New ADODB.Recordset
         xc.Open("Select DISTINCT emp_data.* FROM emp_data LEFT OUTER JOIN CHECKINOUT ON emp_data.em_code = CHECKINOUT.USERID Where (em_code = " & Val(ComboBox1.SelectedValue) & ")", db)
@@ -278,6 +277,7 @@ Public Class hor_rep
         oSheet.Cells(k1, 2) = Label7.Text
         oBook.Close(SaveChanges:=True)
         excel.Quit()
+        System.Threading.Thread.CurrentThread.CurrentCulture = k
         MsgBox("تم تصدير الملف الي ملف اكسيل باسم ")
     End Sub
 
@@ -290,6 +290,7 @@ Public Class hor_rep
 
         If excel Is Nothing Then
             MessageBox.Show("Excel is not properly installed!!")
+            xrs.Close()
             Return
         End If
         Dim k As System.Globalization.CultureInfo
@@ -323,9 +324,9 @@ Public Class hor_rep
             calc_hr()
 
             oSheet = oBook.Sheets.Add()
-            ' Excel sheet names must be unique and at most 31 characters, so the employee name
-            ' must meet both rules or this assignment raises an error.
-            oSheet.Name = ComboBox1.Text
+            ' Excel sheet names must be unique and at most 31 characters: the employee's code
+            ' keeps them apart when names repeat or are empty.
+            oSheet.Name = Strings.Left(xrs.Fields("em_code").Value & " " & ComboBox1.Text, 31)
 
             oSheet.Cells(1, 1) = "تقرير الساعات"
             oSheet.Cells(2, 1) = "اسم العامل " & ComboBox1.Text
@@ -353,8 +354,10 @@ Public Class hor_rep
             xrs.MoveNext()
 
         End While
+        xrs.Close()
         oBook.Close(SaveChanges:=True)
         excel.Quit()
+        System.Threading.Thread.CurrentThread.CurrentCulture = k
         MsgBox("تم تصدير الملف الي ملف اكسيل باسم ")
 
     End Sub

@@ -109,6 +109,11 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
         Public Sub Refresh()
         End Sub
 
+        ''' <summary>Releases the report: it holds no file any more.</summary>
+        Public Sub Close()
+            FileName = Nothing
+        End Sub
+
         ''' <summary>The report as the viewer shows it: its file, text objects and parameters.</summary>
         Public Overrides Function ToString() As String
             Dim lines As New List(Of String) From {IO.Path.GetFileName(FileName.Replace("\", "/"))}

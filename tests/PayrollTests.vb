@@ -33,6 +33,8 @@ Public Class PayrollTests
     <Test>
     Public Shared Sub Payroll_of_a_small_period_worked_out_by_hand()
         Period()
+        ' Employee 2's Out before any In and second Out in a row add no hours.
+        db.Execute("insert into checkinout (userid, checktime, checktype, p_code, calc_p_id) values (2, '2026/03/01 08:00', 'O', 0, 1), (2, '2026/03/02 12:30', 'O', 0, 1)")
         Dim f = Compute("1")
         ' Daily: 5 days (1st to 5th) of 100 = 500; 1 hour over x 1.5 x 12.50 = 18.75; half an hour
         ' late x 12.50 = 6.25; a shift each unspecified (100), with leave (x 0.5 = 50) and without
@@ -87,12 +89,14 @@ Public Class PayrollTests
         Check.Equal(0, Rows("select * from sal_tbl where calc_p_id = 2").Count)
     End Sub
     Private Shared Function Report(ByVal press As Control) As String
-        Dim text As String = Nothing
+        Dim text As String = Nothing, shown As Object = Nothing
         Dialogs.OnOpen(Of frm_prn)(Sub(p)
                                        text = p.CrystalReportViewer1.Controls(0).Text
+                                       shown = p.CrystalReportViewer1.ReportSource
                                        p.Close()
                                    End Sub)
         Act.Press(press)
+        Check.True(shown.FileName Is Nothing, "the report released when its window closed")
         Return text
     End Function
 
@@ -120,19 +124,45 @@ Public Class PayrollTests
         Check.True(slips.Contains("أحمد|15|287.5|الصافي") AndAlso slips.Contains("سمير|4|8|عدد الساعات الاساسيه") AndAlso slips.Contains("سمير|5|00:30|اجمالي عدد الساعات الغير محققة"), "the payslips: " & String.Join(" / ", slips))
         Check.True(text.StartsWith("prn_3N.rpt"), "the payslips report: " & text)
 
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture.Name
         Press(f.Button3)
+        Check.Equal(culture, Threading.Thread.CurrentThread.CurrentCulture.Name, "the culture given back")
         Dim sheet = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel_report", "مرتبات مارس.xlsx"))
         Check.Equal("[مرتبات مارس]", sheet(0))
         Check.Equal("3" & vbTab & "كود" & vbTab & "اسم الموظف", String.Join(vbTab, sheet(2).Split(CChar(vbTab)).Take(3)))
         Check.Equal("4" & vbTab & "1" & vbTab & "أحمد" & vbTab & "3000.00" & vbTab & "18.75", String.Join(vbTab, sheet(3).Split(CChar(vbTab)).Take(5)))
-        ' Grid columns 0 to 13 are written, so the last is the total deducted.
-        Check.Equal("281.25", sheet(3).Split(CChar(vbTab))(14))
+        ' Grid columns 0 to 15 are written under their headers, the net last.
+        Check.Equal("سلف|ا مستقطع|تأمين|صافي", String.Join("|", sheet(2).Split(CChar(vbTab)).Skip(13)))
+        Check.Equal("281.25|50|287.5", String.Join("|", sheet(3).Split(CChar(vbTab)).Skip(14)))
         Check.Equal("311.25", sheet(5).Split(CChar(vbTab))(14), "the totals row")
+    End Sub
+
+    <Test>
+    Public Shared Sub Lateness_report_bands_each_arrival_and_takes_a_night_arrival_after_midnight()
+        ' Banded lateness; employee 5 works 08:00-16:00, employee 6 23:30-07:30, 8 hours a day.
+        db.Execute("update basic set lat_way = 1, com_allow_a = 0, dep_allow_b = 0, dep_allow_a = 0")
+        db.Execute("insert into emp_data (em_code, em_name, em_salary, hour, hpday, dcount) values (5, 'ماهر', 2400, 0, '1900/01/01 08:00', 30), (6, 'نادر', 2400, 0, null, 30)")
+        db.Execute("insert into period (emp_code, p_code, p_name, p_from, p_to) values (5, 50, 'صباحي', '1900/01/01 08:00', '1900/01/01 16:00'), (6, 60, 'ليلي', '1900/01/01 23:30', '1900/01/01 07:30')")
+        db.Execute("insert into calc_period (calc_period_id, calc_period_name) values (1, 'مارس')")
+        For Each p In {"5,2026/03/01 08:40,I", "5,2026/03/01 16:00,O", "5,2026/03/02 07:50,I", "5,2026/03/02 16:00,O", "6,2026/03/02 00:10,I", "6,2026/03/02 07:30,O"}
+            Dim v = p.Split(","c)
+            db.Execute("insert into checkinout (userid, checktime, checktype, p_code, calc_p_id) values (" & v(0) & ", '" & v(1) & "', '" & v(2) & "', " & v(0) & "0, 1)")
+        Next
+        Dim f = Compute("1")
+        f.DG1.Rows(0).Cells(20).Value = True
+        Report(f.Button2)
+        ' 40 minutes late falls in the half band (4 of 8 hours); the early arrival next day costs nothing.
+        Check.Lines({"2026/03/01|00:40|4", "2026/03/02|00:10|0"}, Rows("select to_char(date, 'YYYY/MM/DD'), lat_p, lat_dis from lat_rep order by date"))
+        f.DG1.Rows(0).Cells(20).Value = False
+        f.DG1.Rows(1).Cells(20).Value = True
+        Report(f.Button2)
+        Check.Lines({"2026/03/02|00:40"}, Rows("select to_char(date, 'YYYY/MM/DD'), lat_p from lat_rep"))
     End Sub
 
     <Test>
     Public Shared Sub Hours_report_of_an_hourly_employee_printed_and_exported()
         Period()
+        db.Execute("insert into emp_data (em_code, em_name, hour, period) values (3, '', 1, 4)")
         xuser_code = 5
         Dim f = Forms.hor_rep
         f.Show()
@@ -150,6 +180,7 @@ Public Class PayrollTests
         Check.True(text.StartsWith("hr_rep.rpt"), "the hours report: " & text)
 
         Dim file = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel_report", "hour_report.xls")
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture.Name
         Press(f.Button2)
         Dim sheet = IO.File.ReadAllLines(file)
         Check.Equal("[hour report]", sheet(0))
@@ -158,8 +189,9 @@ Public Class PayrollTests
         Check.True(sheet.Any(Function(l) l.EndsWith(vbTab & "الاجمالي" & vbTab & "07:30")), "the total")
         Press(f.Button3)
         sheet = IO.File.ReadAllLines(file)
-        Check.True(sheet.Contains("[أحمد]") AndAlso sheet.Contains("[سمير]"), "a sheet an employee: " & String.Join(" / ", sheet))
-        Check.Equal(1, sheet.Where(Function(l) l.EndsWith(vbTab & "الاجمالي" & vbTab & "07:30")).Count(), "the hourly employee's total")
+        Check.True(sheet.Contains("[1 أحمد]") AndAlso sheet.Contains("[2 سمير]") AndAlso sheet.Contains("[3 ]"), "a sheet an employee: " & String.Join(" / ", sheet))
+        Check.Equal(1, sheet.Where(Function(l) l.EndsWith(vbTab & "الاجمالي" & vbTab & "07:30")).Count(), "the hourly employee's total, not the unnamed one's")
+        Check.Equal(culture, Threading.Thread.CurrentThread.CurrentCulture.Name, "the culture given back")
     End Sub
     <Test>
     Public Shared Sub Settings_change_the_payroll_as_the_code_says()
