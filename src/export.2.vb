@@ -130,11 +130,11 @@ Partial Public Class export
                                     ii = ii + 1
                                     x = x + 1
                                     PB1.Maximum = n
-                                    ' Errors are ignored until On Error GoTo 0, including a
-                                    ' progress value above Maximum when the device reports fewer
-                                    ' records than are read.
+                                    ' A progress value above Maximum, when the device reports
+                                    ' fewer records than are read, is ignored.
                                     On Error Resume Next
                                     PB1.Value = ii
+                                    On Error GoTo 0
                                     ' x restarts at 1, so after the first 100 records the form
                                     ' refreshes every 99.
                                     If x = 100 Then
@@ -157,7 +157,6 @@ Partial Public Class export
                                     rslog.Fields("CHECKTIME").Value = ttime
                                     If ttime > #1/1/2019# Then
                                     End If
-                                    On Error GoTo 0
                                     rslog.Update()
                                 End While
                                 write_log("44  ")
@@ -196,7 +195,7 @@ Partial Public Class export
 
                                     ii = ii + 1
                                     x = x + 1
-                                    PB1.Maximum = n
+                                    PB1.Maximum = Math.Max(n, ii)
                                     PB1.Value = ii
                                     If x = 100 Then
                                         Me.Refresh()
@@ -235,6 +234,7 @@ Partial Public Class export
 
                         End If
                     End If
+                    CZKEM1.Disconnect()
                     write_log("88  ")
                     write_log("99  ")
                     rsr1.MoveNext()
@@ -279,6 +279,7 @@ Partial Public Class export
             End If
 
         End If
+        rsrmax.Close()
         write_log("export === 4")
         Label12.Text = "جاري معالجه البيانات"
         Me.Refresh()
@@ -364,6 +365,7 @@ Partial Public Class export
         If irow > 1 Then
             rsrm.Update()
         End If
+        rsrm.Close()
 
         rsr.Close()
         Dim rstemp, rsr_inout, rsget_tmp As New ADODB.Recordset
@@ -387,6 +389,7 @@ Partial Public Class export
             rsr_inout.Update()
         End If
         rstemp.Close()
+        rsr_inout.Close()
 
         PB1.Value = PB1.Maximum
         Me.Refresh()

@@ -80,11 +80,11 @@ Partial Public Class export
                     rs.Open("select * from period where emp_code =" & rs3!em_code, db)
                     While Not rs.EOF
 
-                        ' Style 111 renders CHECKTIME as yyyy/mm/dd, matching the Format pattern,
+                        ' Style 111 renders CHECKTIME as yyyy/mm/dd, matching the invariant pattern,
                         ' so every record on that day matches whatever its time. Cursor 2 and lock
                         ' 3 (dynamic, optimistic) let AddNew and Update write through this
                         ' recordset.
-                        rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & Format(xxdate, "yyyy/MM/dd") & "' and userid= " & rs3!em_code & " and p_code = " & rs!p_code, db, 2, 3)
+                        rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and userid= " & rs3!em_code & " and p_code = " & rs!p_code, db, 2, 3)
                         ' With the default first day of the week, Sunday is 1 and Saturday is 7.
                         ' For example, a vac_day of 6 marks Fridays.
                         xwday = DatePart("w", xxdate)
@@ -128,7 +128,7 @@ Partial Public Class export
                         Else
                             If xday = xvac Or xday = xvac2 Or xday = xvac3 Then
 
-                                rs5.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & Format(xxdate, "yyyy/MM/dd") & "' and (CHECKTYPE = '" & "I" & "' or CHECKTYPE = '" & "O" & "')  and userid = " & rs3!em_code & " and p_code = " & rs!p_code, db)
+                                rs5.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and (CHECKTYPE = '" & "I" & "' or CHECKTYPE = '" & "O" & "')  and userid = " & rs3!em_code & " and p_code = " & rs!p_code, db)
                                 If rs5.RecordCount = 0 Then
                                     rscheck.AddNew()
                                     rscheck!USERID = rs3!em_code
@@ -157,7 +157,7 @@ Partial Public Class export
                     ' Advance the date only after every period row has been checked for it.
                     xxdate = DateAdd("d", 1, xxdate)
                 Else
-                    rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & Format(xxdate, "yyyy/MM/dd") & "' and userid= " & rs3!em_code, db, 2, 3)
+                    rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and userid= " & rs3!em_code, db, 2, 3)
                     xwday = DatePart("w", xxdate)
 
                     Select Case xwday
@@ -197,7 +197,7 @@ Partial Public Class export
                     Else
                         If xday = xvac Or xday = xvac2 Or xday = xvac3 Then
 
-                            rs5.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & Format(xxdate, "yyyy/MM/dd") & "' and (CHECKTYPE = '" & "I" & "' )  and userid = " & rs3!em_code, db)
+                            rs5.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and (CHECKTYPE = '" & "I" & "' )  and userid = " & rs3!em_code, db)
                             If rs5.RecordCount = 0 Then
                                 xday1 = Weekday(xxdate)
                                 If xday1 = xvac Or xday1 = xvac2 Or xday1 = xvac3 Then
@@ -227,7 +227,7 @@ Partial Public Class export
             ' per-day mode this pass adds nothing.
             While xxdate <= xd2
 
-                rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & Format(xxdate, "yyyy/MM/dd") & "' and userid= " & rs3!em_code, db, 2, 3)
+                rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and userid= " & rs3!em_code, db, 2, 3)
                 If rscheck.RecordCount = 0 Then
 
                     If xflag = 0 Then
@@ -246,6 +246,8 @@ Partial Public Class export
             End While
             rs3.MoveNext()
         End While
+        rs3.Close()
+        If rs.State = 1 Then rs.Close()
 
     End Sub
 
@@ -294,7 +296,7 @@ Partial Public Class export
             Case vbYes
                 ' Removes every record with that exact CHECKTIME for the employee chosen in
                 ' ComboBox2, not for the employee in the grid row.
-                db.Execute("delete from CHECKINOUT where CHECKTIME = '" & x & "' and userid = " & Val(ComboBox2.SelectedValue))
+                db.Execute("delete from CHECKINOUT where CHECKTIME = '" & x.ToString("yyyy/MM/dd HH:mm:ss.fff", Globalization.CultureInfo.InvariantCulture) & "' and userid = " & Val(ComboBox2.SelectedValue))
         End Select
 
         '--------------temp----------------

@@ -96,6 +96,7 @@ Partial Public Class export
         Else
             p_code = 0
         End If
+        rsp.Close()
         rsr = New ADODB.Recordset
         d3 = New DateTime(d5.Value.Year, d5.Value.Month, d5.Value.Day, d6.Value.Hour, d6.Value.Minute, d6.Value.Second)
         ' The same check time already exists for this user, so the new record is refused.
@@ -235,6 +236,7 @@ Partial Public Class export
             rsr.Update()
             rsr.Close()
         End If
+        If rsr.State = 1 Then rsr.Close()
 
         put_task()
     End Sub

@@ -173,6 +173,7 @@ Partial Public Class export
 
         oXLWB.Close(SaveChanges:=True)
         myXLapp.Quit()
+        Threading.Thread.CurrentThread.CurrentCulture = oldCI
 
 
         MsgBox("تم تصدير الملف الي ملف اكسيل باسم ")

@@ -82,6 +82,7 @@ Partial Public Class export
             rs.Fields("user_").Value = xuser_code
         Next
         rs.Update()
+        rs.Close()
         rs = Nothing
         frm_prn.xtype = 8
         frm_prn.xvar1 = xday_
@@ -125,6 +126,7 @@ Partial Public Class export
             rs.Fields("CHECKTIME").Value = dttime
         Loop
         rs.Update()
+        rs.Close()
         sr.Close()
 
     End Sub

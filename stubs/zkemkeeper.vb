@@ -16,6 +16,10 @@ Namespace Global.zkemkeeper
             Return file <> "" AndAlso IO.File.Exists(file)
         End Function
 
+        Public Sub Disconnect()
+            file = ""
+        End Sub
+
         Private Function Lines() As List(Of String())
             Dim l As New List(Of String())
             If file <> "" AndAlso IO.File.Exists(file) Then

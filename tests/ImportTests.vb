@@ -46,6 +46,20 @@ Public Class ImportTests
     End Sub
 
     <Test>
+    Public Shared Sub Import_under_a_culture_that_writes_dates_with_dashes_fills_only_the_missing_day()
+        Employees()
+        Devices()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("sv-SE")
+        Try
+            Import(New Date(2026, 3, 2), New Date(2026, 3, 4))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Check.Lines({"2026-03-02 08:05|I", "2026-03-02 16:02|O", "2026-03-03 08:10|I", "2026-03-04 08:00|R"}, Rows("select checktime, checktype from checkinout where userid = 1 order by checktime"))
+    End Sub
+
+    <Test>
     Public Shared Sub Import_from_a_file_and_of_manual_entries_only_and_reimport_refused()
         Employees()
         Devices()
@@ -144,6 +158,7 @@ Public Class ImportTests
     <Test>
     Public Shared Sub Punch_added_edited_and_deleted()
         Dim f = Review()
+        db.Execute("update checkinout set checktime = '2026/03/02 08:05:00.250' where checktime = '2026/03/02 08:05'")
         f.d5.Value = New Date(2026, 3, 4)
         f.d6.Value = New Date(2026, 3, 4, 16, 0, 0)
         f.RadioButton4.Checked = True
@@ -250,7 +265,9 @@ Public Class ImportTests
         Dialogs.Pump()
         Dim file = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel_report", "report.xls")
         Check.Equal(New Date(2026, 3, 2, 9, 0, 0), f.DG1.Rows(0).Cells(3).Value, "the punch's own time")
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture.Name
         Press(f.Button12)
+        Check.Equal(culture, Threading.Thread.CurrentThread.CurrentCulture.Name, "the culture given back")
         Dim text = IO.File.ReadAllLines(file)
         ' Two days of 4 basic hours; 4:30 + 3:00 worked.
         Check.Lines({"[Report]", "1" & vbTab & "استيراد البيانات",
