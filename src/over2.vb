@@ -42,7 +42,7 @@ Public Class over2
 
         If rs.Fields("Hour").Value = 0 Then
             xsalf = IIf(IsDBNull(rs.Fields("em_salary").Value) = True, 0, rs.Fields("em_salary").Value)
-            xhf = get_time(IIf(IsDBNull(rs.Fields("hpday").Value) = True, 1, rs.Fields("hpday").Value))
+            xhf = get_time(IIf(IsDBNull(rs.Fields("hpday").Value) = True, #1:00:00 AM#, rs.Fields("hpday").Value))
             xdcount = IIf(IsDBNull(rs.Fields("dcount").Value) = True, 1, rs.Fields("dcount").Value)
             ' Hourly rate is salary / working days / xhf; for example, salary 3000, dcount 30 and
             ' xhf 0.5 give a rate of 200. A null dcount or hpday becomes 1, so a null never
@@ -73,7 +73,7 @@ Public Class over2
         D2.Value = Convert.ToDateTime("12:00:00 AM")
         If xnew = False Then
             rs.Open("select * from emp_data where em_code = " & xem_code, db, 2, 3)
-            xhour = get_time(rs.Fields("hpday").Value) * 24
+            xhour = get_time(IIf(IsDBNull(rs.Fields("hpday").Value) = True, #1:00:00 AM#, rs.Fields("hpday").Value)) * 24
             ' Replaced by the derived rate once TextBox1 below is validated.
             xsal = rs.Fields("em_salary").Value
             rs.Close()

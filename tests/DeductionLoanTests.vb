@@ -70,6 +70,11 @@ Public Class DeductionLoanTests
         Leave(d.TextBox1)
         Press(d.Button6)
         Check.Equal("ادخل قيمة الخصم", Dialogs.Shown.Last())
+        db.Execute("update emp_data set hpday = null where em_code = 1")
+        Leave(d.TextBox1)
+        d.D2.Value = New Date(1900, 1, 1, 2, 0, 0)
+        Leave(d.D2)
+        Check.Equal("200.00", d.TextBox4.Text, "no hours a day: one hour of a day's pay")
         Dim l As New loan2 With {.xnew_ = True, .xem_code = 1}
         l.Show()
         Press(l.Button6)
