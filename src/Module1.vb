@@ -790,7 +790,8 @@ rer2:
 
     ''' <summary>
     ''' The shift (p_code) of the employee's that the time t1 falls in, its window widened by the
-    ''' allowances; 0 when none. in_out, in_out2, absent and in_out3 match their punches by it.
+    ''' allowances; 0 when none. in_out, in_out2, absent, in_out3, the import and the review's
+    ''' re-match match their punches by it.
     ''' </summary>
     Public Function get_pcode(ByVal xemp As Integer, ByVal t1 As Date) As Integer
         Dim rsx As New ADODB.Recordset

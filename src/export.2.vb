@@ -54,7 +54,6 @@ Partial Public Class export
         Dim tverifycode As Long
         Dim ii As Long
         Dim rsr As New ADODB.Recordset
-        Dim rsl As New ADODB.Recordset
         Dim rsr1 As New ADODB.Recordset
         Dim rsrm As New ADODB.Recordset
         Dim rsrmax As New ADODB.Recordset
@@ -288,66 +287,13 @@ Partial Public Class export
         rsr.Open("select * from exportdata where CHECKTIME >='" & D1.Value.Date & " 00:00:00'  and CHECKTIME <='" & D2.Value.Date & " 23:59:59' " & ST2 & " Order By checktime", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         rsrm.Open("select USERID,CHECKTIME,CHECKTYPE,sensorid,p_code from checkinout", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         write_log("export === 6")
-        Dim comp_allow_b, dep_allow_a As Integer
-        Dim start_att, time1, time2 As DateTime
-        Dim t1, t3, t5 As DateTime
         Dim tdate As DateTime
         Dim p_code As Integer
         Dim irow As Long
-        Dim jj As Integer
         For irow = 1 To rsr.RecordCount
-            ' The allowances are multiplied by 60 and used as minutes, so a setting of 1 means 60
-            ' minutes.
-            comp_allow_b = xcom_allow_b * 60
-            dep_allow_a = xdep_allow_a * 60
-            start_att = #1/1/1900#
-            ' An employee with no period rows gets p_code 0.
-            rsl.Open("select * from period where emp_code = " & rsr.Fields("USERID").Value, db, -1, -1)
-            If rsl.RecordCount <> 0 Then
-                For jj = 1 To rsl.RecordCount
-                    ' Each period row is tested against its own window.
-                    time1 = rsl.Fields("p_from").Value
-                    time2 = rsl.Fields("p_to").Value
-                    ' Both ends move to 1900-01-01 so only the time of day is compared.
-                    time1 = New DateTime(1900, 1, 1, time1.Hour, time1.Minute, time1.Second)
-                    time2 = New DateTime(1900, 1, 1, time2.Hour, time2.Minute, time2.Second)
-                    ' The window is widened by the allowances. For example, 08:00–16:00 with comp 1
-                    ' and dep 2 becomes 07:00–18:00.
-                    time1 = DateAdd(DateInterval.Minute, -comp_allow_b, time1)
-                    time2 = DateAdd(DateInterval.Minute, dep_allow_a, time2)
-                    t1 = rsr.Fields("CHECKTIME").Value
-                    ' An end before the start means the shift crosses midnight, for example
-                    ' 22:00–06:00.
-                    If time2 < time1 Then
-                        ' A punch before the window's start hour lies after midnight, on the next day.
-                        If t1.Hour < time1.Hour Then
-                            t3 = New DateTime(1900, 1, 2, t1.Hour, t1.Minute, t1.Second)
-                        Else
-                            t3 = New DateTime(1900, 1, 1, t1.Hour, t1.Minute, t1.Second)
-                        End If
-                    Else
-                        t3 = New DateTime(1900, 1, 1, t1.Hour, t1.Minute, t1.Second)
-                    End If
-                    If time2 < time1 Then
-                        t5 = New DateTime(1900, 1, 2, time2.Hour, time2.Minute, time2.Second)
-                    Else
-                        t5 = New DateTime(1900, 1, 1, time2.Hour, time2.Minute, time2.Second)
-                    End If
-                    ' The first period whose widened window (time1 to t5) holds the punch wins. For
-                    ' a 07:00–18:00 window, a 08:15 punch matches and a 19:00 punch does not.
-                    If t3 >= time1 And t3 <= t5 Then
-                        p_code = rsl.Fields("p_code").Value
-                        Exit For
-                    End If
-                    ' This is reset on each miss, so a punch matching no period is saved with
-                    ' p_code 0.
-                    p_code = 0
-                    rsl.MoveNext()
-                Next
-            Else
-                p_code = 0
-            End If
-            rsl.Close()
+            ' Each punch gets the shift whose window, widened by the allowances, holds it; 0 when
+            ' none.
+            p_code = get_pcode(rsr.Fields("USERID").Value, rsr.Fields("CHECKTIME").Value)
             ' ADO saves a pending new row when AddNew is called again, so each pass commits the
             ' previous punch and only the last one waits for the Update after the loop.
             rsrm.AddNew()

@@ -268,90 +268,13 @@ Partial Public Class export
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim rs, rs1 As New ADODB.Recordset
-        Dim chkdate, d1, d2, d, new_d1, new_d2, d_day, end_d2 As Date
-        Dim sts, m1, g1, i As Integer
+        Dim rs As New ADODB.Recordset
+        Dim sts As Integer
 
         rs.Open("select USERID,CHECKTIME,CHECKTYPE,sensorid,p_code from checkinout where userid =" & ComboBox2.SelectedValue & " and (CHECKTIME>= '" & D3.Value.Date & " 00:00:00'  " & " and CHECKTIME <='" & D4.Value.Date & " 23:59:59'  )", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While Not rs.EOF
 
-            chkdate = #1/1/1900#
-
-            chkdate = #1/1/1900#
-
-            rs1.Open("select * from period where emp_code = " & rs.Fields("USERID").Value, db)
-
-
-            ' The allowances are converted from hours to minutes. The period window opens m1
-            ' minutes earlier and closes g1 minutes later.
-            m1 = xcom_allow_b * 60
-            g1 = xdep_allow_a * 60
-
-
-            If rs1.RecordCount = 0 Then
-                sts = 0
-
-            Else
-
-
-                For i = 1 To rs1.RecordCount
-                    new_d1 = rs1.Fields("p_from").Value
-                    new_d2 = rs1.Fields("p_to").Value
-
-                    ' Moves the period times onto 1900-01-01 so that only the time of day is compared.
-                    new_d1 = New Date(1900, 1, 1, new_d1.Hour, new_d1.Minute, new_d1.Second)
-                    new_d2 = New Date(1900, 1, 1, new_d2.Hour, new_d2.Minute, new_d2.Second)
-
-                    new_d1 = DateAdd(DateInterval.Minute, 0 - m1, new_d1)
-                    new_d2 = DateAdd(DateInterval.Minute, g1, new_d2)
-
-
-                    d = rs.Fields("CHECKTIME").Value
-
-                    d1 = New Date(1900, 1, 2, d.Hour, d.Minute, d.Second)
-
-                    ' An end before the start means the period crosses midnight.
-                    If new_d2 < new_d1 Then
-
-                        ' A punch before the window's start hour lies after midnight, on the next day.
-                        If d.Hour < new_d1.Hour Then
-
-                            d2 = New Date(1900, 1, 2, d.Hour, d.Minute, d.Second)
-                        Else
-                            d2 = New Date(1900, 1, 1, d.Hour, d.Minute, d.Second)
-                        End If
-
-
-                    Else
-                        d2 = New Date(1900, 1, 1, d.Hour, d.Minute, d.Second)
-
-                    End If
-
-
-                    d_day = New Date(1900, 1, 1, d.Hour, d.Minute, d.Second)
-
-                    If new_d2 < new_d1 Then
-                        end_d2 = New Date(1900, 1, 2, new_d2.Hour, new_d2.Minute, new_d2.Second)
-                    Else
-                        end_d2 = New Date(1900, 1, 1, new_d2.Hour, new_d2.Minute, new_d2.Second)
-                    End If
-
-                    ' The first period whose widened window (new_d1 to end_d2) holds the punch
-                    ' supplies p_code. If no period matches, p_code stays 0.
-                    If d2 >= new_d1 And d2 <= end_d2 Then
-                        sts = rs1.Fields("p_code").Value
-                        GoTo exit_loop
-                    End If
-                    sts = 0
-                    rs1.MoveNext()
-
-                Next
-
-
-            End If
-
-exit_loop:
-            rs1.Close()
+            sts = get_pcode(rs.Fields("USERID").Value, rs.Fields("CHECKTIME").Value)
 
             ' The row is found again by user and exact punch time, and its p_code is set.
             db.Execute("update  checkinout set p_code = " & sts & " where userid =" & ComboBox2.SelectedValue & " and CHECKTIME = '" & Format(rs.Fields("CHECKTIME").Value, "yyyy/MM/dd hh:mm:ss tt") & "'")
