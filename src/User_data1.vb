@@ -75,7 +75,7 @@ Public Class User_data1
             Exit Sub
         End If
         rs.Close()
-        rs.Open(CreateCommand("select * from users where code = ?", CDbl(Val(TextBox1.Text))), , 2, 3)
+        rs.Open(CreateCommand("select * from users where code = ?", CDbl(Val(TextBox1.Text))), , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         If xnew Then
             rs.AddNew()
             rs.Fields("code").Value = Val(TextBox1.Text)

@@ -73,7 +73,7 @@ Public Class basic
     End Function
     Private Sub redata()
         Dim bf As New ADODB.Recordset
-        bf.Open("SELECT * FROM DevicesP", db, 2, 3)
+        bf.Open("SELECT * FROM DevicesP", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         ' Removes rows only, so reloading never repeats the schema.
         table.Clear()
         Dim j As Integer
@@ -138,7 +138,7 @@ Public Class basic
         Else
             Dim dv As New ADODB.Recordset
             ' All four octets must match for a device to count as a duplicate.
-            dv.Open("SELECT * From DevicesP WHERE (i_p1 = '" & SqlText(TextBox13.Text) & "') AND (i_p2 = '" & SqlText(TextBox14.Text) & "') AND (i_p3 = '" & SqlText(TextBox15.Text) & "') AND (i_p4 = '" & SqlText(TextBox16.Text) & "')", db, 2, 3)
+            dv.Open("SELECT * From DevicesP WHERE (i_p1 = '" & SqlText(TextBox13.Text) & "') AND (i_p2 = '" & SqlText(TextBox14.Text) & "') AND (i_p3 = '" & SqlText(TextBox15.Text) & "') AND (i_p4 = '" & SqlText(TextBox16.Text) & "')", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             If dv.RecordCount > 0 Then
                 MsgBox("لا يمكن استخدام أكثر من جهاز بنفس ال IP", , xapp)
                 dv.Close()
@@ -147,7 +147,7 @@ Public Class basic
                 With dv
                     ' Opening an INSERT only executes it. Val turns a non-numeric port into 0,
                     ' e.g. "4370abc" → 4370.
-                    .Open("INSERT INTO DevicesP (dvtype, i_p1, i_p2, i_p3, i_p4, chkinvar, chkoutvar, xport) VALUES (" & CStr(ComboBox2.SelectedIndex) & ", '" & SqlText(TextBox13.Text) & "', '" & SqlText(TextBox14.Text) & "', '" & SqlText(TextBox15.Text) & "', '" & SqlText(TextBox16.Text) & "', '" & SqlText(TextBox18.Text) & "', '" & SqlText(TextBox19.Text) & "', " & Val(TextBox17.Text) & ")", db, 2, 3)
+                    .Open("INSERT INTO DevicesP (dvtype, i_p1, i_p2, i_p3, i_p4, chkinvar, chkoutvar, xport) VALUES (" & CStr(ComboBox2.SelectedIndex) & ", '" & SqlText(TextBox13.Text) & "', '" & SqlText(TextBox14.Text) & "', '" & SqlText(TextBox15.Text) & "', '" & SqlText(TextBox16.Text) & "', '" & SqlText(TextBox18.Text) & "', '" & SqlText(TextBox19.Text) & "', " & Val(TextBox17.Text) & ")", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
                     redata()
                 End With
             End If
@@ -157,8 +157,7 @@ Public Class basic
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim AnsR As Integer
         AnsR = MsgBox("سوف يتم حذف الجهاز هل تريد الاستمرار ؟", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, xapp)
-        ' MsgBox returns 6 for Yes, which equals DialogResult.Yes.
-        If AnsR = DialogResult.Yes And DG1.SelectedCells.Count > 0 Then
+        If AnsR = vbYes And DG1.SelectedCells.Count > 0 Then
             Dim GD As New ADODB.Recordset
             ' Every DevicesP row with the selected row's four octets is removed.
             db.Execute("DELETE From DevicesP WHERE (i_p1 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(6).Value.ToString) & "') AND (i_p2 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(7).Value.ToString) & "') AND (i_p3 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(8).Value.ToString) & "') AND (i_p4 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(9).Value.ToString) & "')")

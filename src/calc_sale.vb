@@ -131,7 +131,7 @@ Public Class calc_sale
     ''' </summary>
     Sub new_calc_sal()
         If Trim(ComboBox2.Text) = "" Then
-            MsgBox("اختار الفترة المحاسبية", 0, xapp)
+            MsgBox("اختار الفترة المحاسبية", MsgBoxStyle.OkOnly, xapp)
             ComboBox2.Focus()
             Exit Sub
         End If
@@ -484,9 +484,7 @@ Public Class calc_sale
                     w_v_outsout = IIf(IsDBNull(rsperiod.Fields("tl").Value), 0, rsperiod.Fields("tl").Value)
 
                     rsperiod.Close()
-                    ' Cursor type 2 and lock type 3 are adOpenDynamic and adLockOptimistic, which
-                    ' AddNew and Update need.
-                    rsperiod.Open("select * from sal_tbl", db, 2, 3)
+                    rsperiod.Open("select * from sal_tbl", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                     With rsperiod
                         .AddNew()
                         .Fields("emp_id").Value = rs.Fields("em_code").Value
@@ -579,7 +577,7 @@ Public Class calc_sale
 
 
                     rsperiod.Close()
-                    rsperiod.Open("select * from sal_tbl", db, 2, 3)
+                    rsperiod.Open("select * from sal_tbl", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                     With rsperiod
                         .AddNew()
                         .Fields("emp_id").Value = rs.Fields("em_code").Value
@@ -727,7 +725,7 @@ Public Class calc_sale
                 ' report holds exactly one employee's rows.
                 db.Execute("delete from lat_rep")
                 If rs.State = 1 Then rs.Close()
-                rs.Open("select * from lat_rep ", db, 2, 3)
+                rs.Open("select * from lat_rep ", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                 R_x = DG1.Rows(kk).Cells(0).Value
                 Dim rs_in = New ADODB.Recordset
                 If rs_in.State = 1 Then rs_in.Close()
@@ -1024,7 +1022,7 @@ Public Class calc_sale
         Dim rs = New ADODB.Recordset
         Dim r As Integer
         With rs
-            .Open("select * from [print]where [user_] = '" & xuser_code & "' ", db, 2, 3)
+            .Open("select * from [print]where [user_] = '" & xuser_code & "' ", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
 
             For r = 0 To DG1.Rows.Count - 1
                 ' Each AddNew saves the pending row in ADO, so one Update after the loop is enough
@@ -1109,7 +1107,7 @@ Public Class calc_sale
                 End If
                 Dim rs_dis = New ADODB.Recordset
                 With rs_dis
-                    .Open("select * from [print] where [user_] = '" & xuser_code & "' ", db, 2, 3)
+                    .Open("select * from [print] where [user_] = '" & xuser_code & "' ", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                     .AddNew()
                     .Fields("f1").Value = DG1.Rows(r).Cells(1).Value
                     .Fields("f2").Value = DG1.Rows(r).Cells(2).Value

@@ -50,7 +50,7 @@ Public Class depart1
         rs.Open("select max(code) as last_ from " & xtable, db)
         xcode = IIf(IsDBNull(rs.Fields("last_").Value), 0, rs.Fields("last_").Value) + 1
         rs.Close()
-        rs.Open("select * from " & xtable, db, 2, 3)
+        rs.Open("select * from " & xtable, db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         rs.AddNew()
         rs.Fields("code").Value = xcode
         rs.Fields("name").Value = Trim(TextBox1.Text)
@@ -64,7 +64,7 @@ Public Class depart1
         Dim xcode As Integer = sel_code()
         If xcode = 0 Then Exit Sub
         If bad_name() Then Exit Sub
-        rs.Open(CreateCommand("select * from " & xtable & " where code = ?", CDbl(xcode)), , 2, 3)
+        rs.Open(CreateCommand("select * from " & xtable & " where code = ?", CDbl(xcode)), , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         rs.Fields("name").Value = Trim(TextBox1.Text)
         rs.Update()
         rs.Close()

@@ -117,7 +117,7 @@ Public Class emp_data1
             End If
             rs.Close()
         End If
-        rs.Open(CreateCommand("select * from emp_data where em_code = ?", CDbl(Val(TextBox1.Text))), , 2, 3)
+        rs.Open(CreateCommand("select * from emp_data where em_code = ?", CDbl(Val(TextBox1.Text))), , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         If xnew Then
             If rs.RecordCount > 0 Then
                 rs.Close()
@@ -171,7 +171,7 @@ Public Class emp_data1
         rs.Open("select max(p_code) as last_ from period", db)
         xcode = IIf(IsDBNull(rs.Fields("last_").Value), 0, rs.Fields("last_").Value) + 1
         rs.Close()
-        rs.Open("select * from period", db, 2, 3)
+        rs.Open("select * from period", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         rs.AddNew()
         rs.Fields("emp_code").Value = Val(TextBox1.Text)
         rs.Fields("p_code").Value = xcode

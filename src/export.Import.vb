@@ -257,13 +257,12 @@ Partial Public Class export
         write_log("export === 3")
         ' Dates are written into the SQL in the current culture's format, covering D1 00:00:00
         ' through D2 23:59:59.
-        rsrmax.Open("select * from checkinout where CHECKTIME >='" & D1.Value.Date & " 00:00:00' and CHECKTIME <='" & D2.Value.Date & " 23:59:59'" & ST2, db, -1, -1)
+        rsrmax.Open("select * from checkinout where CHECKTIME >='" & D1.Value.Date & " 00:00:00' and CHECKTIME <='" & D2.Value.Date & " 23:59:59'" & ST2, db, ADODB.CursorTypeEnum.adOpenUnspecified, ADODB.LockTypeEnum.adLockUnspecified)
         Dim VAll As Integer
         If rsrmax.RecordCount > 0 Then
             VAll = MsgBox("تم استيراد بيانات خلال هذه الفترة من قبل .. هل تريد اعادة الاستيراد؟", vbYesNo + vbCritical, xapp)
-            ' 6 is the Yes answer. On No, the method returns with the staged punches left in
-            ' exportdata.
-            If VAll = 6 Then
+            ' On No, the method returns with the staged punches left in exportdata.
+            If VAll = vbYes Then
                 ' This deletes with the same range and employee filter as the check above, so
                 ' re-importing does not double the punches.
                 db.Execute("delete from checkinout where  CHECKTIME >='" & D1.Value.Date & " 00:00:00 ' and CHECKTIME <='" & D2.Value.Date & " 23:59:59'" & ST2)

@@ -81,10 +81,8 @@ Partial Public Class export
                     While Not rs.EOF
 
                         ' Style 111 renders CHECKTIME as yyyy/mm/dd, matching the invariant pattern,
-                        ' so every record on that day matches whatever its time. Cursor 2 and lock
-                        ' 3 (dynamic, optimistic) let AddNew and Update write through this
-                        ' recordset.
-                        rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and userid= " & rs3!em_code & " and p_code = " & rs!p_code, db, 2, 3)
+                        ' so every record on that day matches whatever its time.
+                        rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and userid= " & rs3!em_code & " and p_code = " & rs!p_code, db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
                         ' With the default first day of the week, Sunday is 1 and Saturday is 7.
                         ' For example, a vac_day of 6 marks Fridays.
                         xwday = DatePart("w", xxdate)
@@ -157,7 +155,7 @@ Partial Public Class export
                     ' Advance the date only after every period row has been checked for it.
                     xxdate = DateAdd("d", 1, xxdate)
                 Else
-                    rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and userid= " & rs3!em_code, db, 2, 3)
+                    rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and userid= " & rs3!em_code, db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
                     xwday = DatePart("w", xxdate)
 
                     Select Case xwday
@@ -227,7 +225,7 @@ Partial Public Class export
             ' per-day mode this pass adds nothing.
             While xxdate <= xd2
 
-                rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and userid= " & rs3!em_code, db, 2, 3)
+                rscheck.Open("select * from CHECKINOUT where CONVERT(varchar, CHECKTIME, 111) ='" & xxdate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "' and userid= " & rs3!em_code, db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
                 If rscheck.RecordCount = 0 Then
 
                     If xflag = 0 Then

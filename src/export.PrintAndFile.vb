@@ -69,7 +69,7 @@ Partial Public Class export
         End If
 
 
-        rs.Open("select * from [print]where [user_] = " & xuser_code, db, 2, 3)
+        rs.Open("select * from [print]where [user_] = " & xuser_code, db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         For i As Integer = 0 To DG1.RowCount - 1
             rs.AddNew()
             rs.Fields("f1").Value = Format(DG1.Rows(i).Cells(2).Value, "yyyy/MM/dd")
@@ -112,7 +112,7 @@ Partial Public Class export
         Dim io As String
         Dim rs = New ADODB.Recordset
 
-        rs.Open("select * from exportdata ", db, 2, 3)
+        rs.Open("select * from exportdata ", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While sr.Peek <> -1
             strLine = sr.ReadLine()
             id = Field(strLine, Chr(9), 1)

@@ -64,7 +64,7 @@ Public Class hor_rep
         db.Execute("delete from tmp_hr")
 
         Dim m1 As New ADODB.Recordset
-        m1.Open("select * from tmp_hr", db, 2, 3)
+        m1.Open("select * from tmp_hr", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Dim con As New Integer
         Dim s0 As Date
@@ -193,7 +193,7 @@ Public Class hor_rep
         db.Execute("delete from [print] WHERE [user_] ='" & xuser_code & "'")
         Dim prn As ADODB.Recordset = xrs
         Dim i As Integer
-        prn.Open("select * from [print]where [user_] = '" & xuser_code & "' ", db, 2, 3)
+        prn.Open("select * from [print]where [user_] = '" & xuser_code & "' ", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         With DG1
             For i = 0 To DG1.Rows.Count - 1
                 prn.AddNew()

@@ -67,7 +67,7 @@ Public Class in_out
         TextBox2.Text = emp_name()
         If TextBox2.Text = "" Then Exit Sub
         t1 = New Date(d3.Value.Year, d3.Value.Month, d3.Value.Day, D1.Value.Hour, D1.Value.Minute, 0)
-        rs.Open("select * from tmpcheck", db, 2, 3)
+        rs.Open("select * from tmpcheck", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         rs.AddNew()
         rs.Fields("tuserid").Value = Val(TextBox1.Text)
         rs.Fields("tchecktype").Value = xtype()

@@ -211,13 +211,11 @@ Public Class loan2
             End If
 
             rs.Close()
-            ' 2 and 3 are the ADODB dynamic cursor and optimistic lock, which AddNew and Update
-            ' need.
-            rs.Open("select * from loan ", db, 2, 3)
+            rs.Open("select * from loan ", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             rs.AddNew()
 
         Else
-            rs.Open("select * from loan where lo_code = " & xcode, db, 2, 3)
+            rs.Open("select * from loan where lo_code = " & xcode, db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         End If
         rs.Fields("emp_code").Value = ComboBox1.SelectedValue
         rs.Fields("lo_code").Value = xcode
@@ -230,7 +228,7 @@ Public Class loan2
         ' The whole schedule is deleted and rewritten, so an edit replaces the old instalments
         ' instead of appending to them.
         db.Execute("delete from loan_d where lo_code = " & xcode)
-        rs.Open("select * from loan_d ", db, 2, 3)
+        rs.Open("select * from loan_d ", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         If RadioButton1.Checked = True Then
             rs.AddNew()
             rs.Fields("emp_code").Value = ComboBox1.SelectedValue

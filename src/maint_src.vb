@@ -19,7 +19,7 @@ Public Class maint_src
         rs.Open("select max(code) as last_ from maint_log", db)
         xcode = IIf(IsDBNull(rs.Fields("last_").Value), 0, rs.Fields("last_").Value) + 1
         rs.Close()
-        rs.Open("select * from maint_log", db, 2, 3)
+        rs.Open("select * from maint_log", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         rs.AddNew()
         rs.Fields("code").Value = xcode
         rs.Fields("date").Value = Now

@@ -25,8 +25,7 @@ Public Class over2
         If TextBox1.Text = "" Then Exit Sub
 
         rs = New ADODB.Recordset
-        ' The 2 and 3 are adOpenDynamic and adLockOptimistic.
-        rs.Open("select * from emp_data where em_code = " & Val(TextBox1.Text), db, 2, 3)
+        rs.Open("select * from emp_data where em_code = " & Val(TextBox1.Text), db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.RecordCount = 0 Then
             MsgBox("الكود غير صحيح")
             rs.Close()
@@ -72,12 +71,12 @@ Public Class over2
         rs1 = New ADODB.Recordset
         D2.Value = Convert.ToDateTime("12:00:00 AM")
         If xnew = False Then
-            rs.Open("select * from emp_data where em_code = " & xem_code, db, 2, 3)
+            rs.Open("select * from emp_data where em_code = " & xem_code, db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             xhour = get_time(IIf(IsDBNull(rs.Fields("hpday").Value) = True, #1:00:00 AM#, rs.Fields("hpday").Value)) * 24
             ' Replaced by the derived rate once TextBox1 below is validated.
             xsal = rs.Fields("em_salary").Value
             rs.Close()
-            rs1.Open("select * from sub_ext where type1 = " & xtype & " and em_code = " & xem_code & " and date = '" & ydate & "' and rec_no = " & xser, db, 2, 3)
+            rs1.Open("select * from sub_ext where type1 = " & xtype & " and em_code = " & xem_code & " and date = '" & ydate & "' and rec_no = " & xser, db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             TextBox1.Text = rs1.Fields("em_code").Value
             TextBox1_Validated(TextBox1, EventArgs.Empty)
             TextBox4.Text = rs1.Fields("aml").Value
@@ -167,12 +166,12 @@ Public Class over2
                 xser = IIf(IsDBNull(rs.Fields("Last_").Value) = True, 0, rs.Fields("Last_").Value) + 1
             End If
             rs.Close()
-            rs.Open("select * from sub_ext", db, 2, 3)
+            rs.Open("select * from sub_ext", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             rs.AddNew()
         Else
 
             ' The row is found by the key passed in, not by the code now in TextBox1.
-            rs.Open("select * from sub_ext where type1 = " & xtype & " and em_code = " & xem_code & " and date = '" & ydate & "' and rec_no = " & xser, db, 2, 3)
+            rs.Open("select * from sub_ext where type1 = " & xtype & " and em_code = " & xem_code & " and date = '" & ydate & "' and rec_no = " & xser, db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         End If
 
         With rs

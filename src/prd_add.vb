@@ -19,7 +19,7 @@ Public Class prd_add
         rs.Open("select max(calc_period_id) as last_ from calc_period", db)
         xcode = IIf(IsDBNull(rs.Fields("last_").Value), 0, rs.Fields("last_").Value) + 1
         rs.Close()
-        rs.Open("select * from calc_period", db, 2, 3)
+        rs.Open("select * from calc_period", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         rs.AddNew()
         rs.Fields("calc_period_id").Value = xcode
         rs.Fields("calc_period_name").Value = Trim(TextBox1.Text)
