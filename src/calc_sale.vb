@@ -135,10 +135,10 @@ Public Class calc_sale
             ComboBox2.Focus()
             Exit Sub
         End If
-        Dim sid, sh, syear, smin, sm, pp1, rr, n_dd1 As Integer
+        Dim sid, fri_pay, wrk_fact, lat_way, abs_cnt, pp1, rr, n_dd1 As Integer
         Dim p_ou_dis, p_iu_dis, p_iu_dis_a, do_dis, dd_dis, fn_p, f_to, f_in As Single
         Dim sAIN, allowP, n_sal, n_dd, f_hr, n_dd_cp, ins_v As Single
-        Dim p_RR_dis, w_late, late_p, w_v_outsout, w_v_insin, w_updis_ou As Single
+        Dim p_RR_dis, w_late, late_p, tot_loan, w_v_insin, w_updis_ou As Single
         Dim w_dis_to, w_dis_in, w_dis_ou, t_sub, t_ext, v_time, tot_ff As Single
         Dim v, v1, v_q, n_eT As Single
         Dim updis_f As Double
@@ -160,7 +160,6 @@ Public Class calc_sale
         rs.Close()
         If sid = 1 Then
 
-            sh = 1
             rs.Open("select * from basic", db)
 
             do_dis = IIf(IsDBNull(rs.Fields("oabs").Value), 1, rs.Fields("oabs").Value)
@@ -173,15 +172,13 @@ Public Class calc_sale
             fn_p = IIf(IsDBNull(rs.Fields("fn_p").Value), 1, rs.Fields("fn_p").Value)
             f_to = IIf(IsDBNull(rs.Fields("sub_fact").Value), 1, rs.Fields("sub_fact").Value)
             f_in = IIf(IsDBNull(rs.Fields("ext_fact").Value), 1, rs.Fields("ext_fact").Value)
-            syear = IIf(IsDBNull(rs.Fields("wrk_fact").Value), 0, rs.Fields("wrk_fact").Value)
-            smin = IIf(IsDBNull(rs.Fields("lat_way").Value), 0, rs.Fields("lat_way").Value)
-            ' sh is overwritten here by fri_pay, and only this value decides the absence top-up
-            ' for hourly staff.
-            sh = IIf(IsDBNull(rs.Fields("fri_pay").Value), 0, rs.Fields("fri_pay").Value)
-            sm = IIf(IsDBNull(rs.Fields("abs_cnt").Value), 0, rs.Fields("abs_cnt").Value)
+            wrk_fact = IIf(IsDBNull(rs.Fields("wrk_fact").Value), 0, rs.Fields("wrk_fact").Value)
+            lat_way = IIf(IsDBNull(rs.Fields("lat_way").Value), 0, rs.Fields("lat_way").Value)
+            fri_pay = IIf(IsDBNull(rs.Fields("fri_pay").Value), 0, rs.Fields("fri_pay").Value)
+            abs_cnt = IIf(IsDBNull(rs.Fields("abs_cnt").Value), 0, rs.Fields("abs_cnt").Value)
             ' Banded lateness already expresses the cost as hours of a day, so the lateness factor
             ' is set to 1.
-            If smin = 1 Then
+            If lat_way = 1 Then
                 f_to = 1
             End If
             rs.Close()
@@ -232,10 +229,10 @@ Public Class calc_sale
                 p_RR_dis = 0
                 w_late = 0
                 late_p = 0
-                w_v_outsout = 0
+                tot_loan = 0
                 ' When wrk_fact = 1, the employee's lat_fact replaces the lateness factor, even
                 ' after lat_way has forced it to 1.
-                If syear = 1 Then
+                If wrk_fact = 1 Then
                     f_to = IIf(IsDBNull(rs.Fields("lat_fact").Value), 1, rs.Fields("lat_fact").Value)
                 End If
 
@@ -319,7 +316,7 @@ Public Class calc_sale
                                         v1 = DateDiff(DateInterval.Minute, x_t2, x_t1) / 60
                                         If v1 > allowP Then late_p = late_p + v1 - allowP
                                     Else
-                                        If smin = 1 Then
+                                        If lat_way = 1 Then
                                             ' With lat_way = 1, lateness is banded rather than
                                             ' measured. The hours late are clamped to 0 when
                                             ' negative, reduced by 24 when above 24, and rounded
@@ -481,7 +478,7 @@ Public Class calc_sale
 
                     rsperiod.Close()
                     rsperiod.Open("SELECT SUM(aml) as tl From loan_d Where emP_code = " & rs.Fields("em_code").Value & " and (p_date >='" & Format(e_f1, "yyyy/MM/dd") & "' and p_date <='" & Format(e_f2, "yyyy/MM/dd") & "')", db)
-                    w_v_outsout = IIf(IsDBNull(rsperiod.Fields("tl").Value), 0, rsperiod.Fields("tl").Value)
+                    tot_loan = IIf(IsDBNull(rsperiod.Fields("tl").Value), 0, rsperiod.Fields("tl").Value)
 
                     rsperiod.Close()
                     rsperiod.Open("select * from sal_tbl", db, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
@@ -510,7 +507,7 @@ Public Class calc_sale
                         .Fields("Sub").Value = t_sub
                         .Fields("extra").Value = t_ext
                         .Fields("ins_val").Value = ins_v
-                        .Fields("tot_loan").Value = w_v_outsout
+                        .Fields("tot_loan").Value = tot_loan
                         ' Net pay for daily-paid staff is prorated salary plus overtime value and
                         ' extra, minus lateness, insurance, break overrun, the three absence
                         ' values and deductions. Loans are not part of it. Example: 2600 + 37.5 −
@@ -550,11 +547,11 @@ Public Class calc_sale
                     ' With fri_pay = 1 and fewer absence-type records than abs_cnt, each record
                     ' with repeat = 10 or type A adds a full day's hours. Example: abs_cnt 3, two
                     ' absence records, and four such rows at 8 hours add 32 hours.
-                    If sh = 1 Then
+                    If fri_pay = 1 Then
                         n_dd_cp = n_sal / n_dd * n_dd1
 
                         rs2.Open("Select * from checkinout where userid = " & rs.Fields("em_code").Value & " and calc_p_id = " & Val(ComboBox2.SelectedValue) & " And (isnull(repeat,0) = 10 or checktype = 'X' Or checktype = 'B' Or checktype = 'R')  order by checktime", db)
-                        If rs2.RecordCount < sm Then
+                        If rs2.RecordCount < abs_cnt Then
                             Dim rsnm As New ADODB.Recordset
                             rsnm.Open("Select * from checkinout where userid = " & rs.Fields("em_code").Value & " and calc_p_id = " & Val(ComboBox2.SelectedValue) & " And (isnull(repeat,0) = 10 or checktype = 'A' )  order by checktime", db)
                             If rsnm.RecordCount > 0 Then tot_n = tot_n + rsnm.RecordCount * sAIN
@@ -573,7 +570,7 @@ Public Class calc_sale
 
                     rsperiod.Close()
                     rsperiod.Open("SELECT SUM(aml) as tl From loan_d Where emp_code = " & rs.Fields("em_code").Value & " and (p_date >='" & Format(f1, "yyyy/MM/dd") & "' and p_date <='" & Format(f2, "yyyy/MM/dd") & "')", db)
-                    w_v_outsout = IIf(IsDBNull(rsperiod.Fields("tl").Value), 0, rsperiod.Fields("tl").Value)
+                    tot_loan = IIf(IsDBNull(rsperiod.Fields("tl").Value), 0, rsperiod.Fields("tl").Value)
 
 
                     rsperiod.Close()
@@ -589,10 +586,10 @@ Public Class calc_sale
                         .Fields("Sub").Value = t_sub
                         .Fields("extra").Value = t_ext
                         .Fields("ins_val").Value = ins_v
-                        .Fields("tot_loan").Value = w_v_outsout
+                        .Fields("tot_loan").Value = tot_loan
                         ' Net pay for hourly staff is hours × rate + extra − deductions −
                         ' insurance − loans. Example: 160 × 20 + 100 − 50 − 100 − 200 = 2950.00.
-                        .Fields("net_sal").Value = Format(tot_n * n_sal + t_ext - t_sub - ins_v - w_v_outsout, "0.00")
+                        .Fields("net_sal").Value = Format(tot_n * n_sal + t_ext - t_sub - ins_v - tot_loan, "0.00")
                         .Update()
                         .Close()
                     End With
@@ -706,7 +703,7 @@ Public Class calc_sale
     ''' </summary>
     Sub calc_lat()
 
-        Dim rr, R_x, smin, syear, n_dd1 As Integer
+        Dim rr, R_x, lat_way, wrk_fact, n_dd1 As Integer
         Dim dd1, tt, time1, r2, time2, p_ou_time, f_tm As Date
         Dim p_f_dis, p_t_dis, xtx, p_in_xr, c_sh_in, c_sh_in_t, c_sh_ou, lat_t As Date
         Dim xt_f_in, xt_f_in_dis, xt_t, p_to_xr, p_ou_xr As Date
@@ -739,9 +736,9 @@ Public Class calc_sale
                 fn_p = IIf(IsDBNull(rs_in.Fields("fn_p").Value), 1, rs_in.Fields("fn_p").Value)
                 f_to = IIf(IsDBNull(rs_in.Fields("sub_fact").Value), 1, rs_in.Fields("sub_fact").Value)
                 f_in = IIf(IsDBNull(rs_in.Fields("ext_fact").Value), 1, rs_in.Fields("ext_fact").Value)
-                syear = IIf(IsDBNull(rs_in.Fields("wrk_fact").Value), 0, rs_in.Fields("wrk_fact").Value)
-                smin = IIf(IsDBNull(rs_in.Fields("lat_way").Value), 0, rs_in.Fields("lat_way").Value)
-                If smin = 1 Then
+                wrk_fact = IIf(IsDBNull(rs_in.Fields("wrk_fact").Value), 0, rs_in.Fields("wrk_fact").Value)
+                lat_way = IIf(IsDBNull(rs_in.Fields("lat_way").Value), 0, rs_in.Fields("lat_way").Value)
+                If lat_way = 1 Then
                     f_to = 1
                 End If
                 rs_in.Close()
@@ -752,7 +749,7 @@ Public Class calc_sale
                 w_in_sou = 0
                 w_in_sin = 0
                 w_in_sin_ou = 0
-                If syear = 1 Then
+                If wrk_fact = 1 Then
                     f_to = IIf(IsDBNull(rs_in.Fields("lat_fact").Value), 1, rs_in.Fields("lat_fact").Value)
                 End If
                 ' Only daily-paid employees (Hour = 0) produce rows; for anyone else the report
@@ -804,7 +801,7 @@ Public Class calc_sale
                                             w_in_sin_ou = w_in_sin_ou + v1 - allowP
                                         End If
                                     Else
-                                        If smin = 1 Then
+                                        If lat_way = 1 Then
                                             If Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 0.25 Then
                                                 v2 = sAIN * 0
                                             ElseIf Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) >= 0.25 And Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 0.5 Then

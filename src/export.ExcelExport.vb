@@ -29,13 +29,13 @@ Partial Public Class export
 
         ref = System.Reflection.Missing.Value
 
-        Dim fname, d1 As String
-        d1 = My.Application.Info.DirectoryPath & "\" & Trim("excel_report")
-        If Not System.IO.Directory.Exists(d1) Then
-            System.IO.Directory.CreateDirectory(d1)
+        Dim fname, f_dir As String
+        f_dir = My.Application.Info.DirectoryPath & "\" & Trim("excel_report")
+        If Not System.IO.Directory.Exists(f_dir) Then
+            System.IO.Directory.CreateDirectory(f_dir)
         End If
 
-        fname = d1 & "\report.xls"
+        fname = f_dir & "\report.xls"
 
 
         ' Removes an earlier report so SaveAs does not run into an existing file of the same name.
@@ -79,28 +79,28 @@ Partial Public Class export
         Next
 
 
-        Dim minute_allow_hour_agaza, cout_period, total_search_hour As Integer
-        minute_allow_hour_agaza = 0
+        Dim sal_type, cout_period, cout_vac As Integer
+        sal_type = 0
         cout_period = 0
 
         Dim rs As New ADODB.Recordset
 
         rs.Open("Select emp_data.* FROM emp_data " & _
                  " Where (em_code = " & Val(ComboBox2.SelectedValue) & ")", db)
-        minute_allow_hour_agaza = rs.Fields("Hour").Value
+        sal_type = rs.Fields("Hour").Value
         cout_period = rs.Fields("period").Value
         rs.Close()
 
         ' Hours are totalled only for employees whose Hour field is 1. For everyone else the
         ' summary cells show 0 and empty text.
-        If minute_allow_hour_agaza = 1 Then
+        If sal_type = 1 Then
 
             rs.Open("Select * FROM checkinout Where (userid = " & Val(ComboBox2.SelectedValue) & ")" & _
                 " and (checktime >='" & D3.Value.Date & "' and checktime<='" & D4.Value.Date & "')" & _
                 " and checktype = 'A'", db)
 
 
-            total_search_hour = rs.RecordCount
+            cout_vac = rs.RecordCount
 
             rs.Close()
 

@@ -258,11 +258,11 @@ Partial Public Class export
         ' Dates are written into the SQL in the current culture's format, covering D1 00:00:00
         ' through D2 23:59:59.
         rsrmax.Open("select * from checkinout where CHECKTIME >='" & D1.Value.Date & " 00:00:00' and CHECKTIME <='" & D2.Value.Date & " 23:59:59'" & ST2, db, ADODB.CursorTypeEnum.adOpenUnspecified, ADODB.LockTypeEnum.adLockUnspecified)
-        Dim VAll As Integer
+        Dim ans As Integer
         If rsrmax.RecordCount > 0 Then
-            VAll = MsgBox("تم استيراد بيانات خلال هذه الفترة من قبل .. هل تريد اعادة الاستيراد؟", vbYesNo + vbCritical, xapp)
+            ans = MsgBox("تم استيراد بيانات خلال هذه الفترة من قبل .. هل تريد اعادة الاستيراد؟", vbYesNo + vbCritical, xapp)
             ' On No, the method returns with the staged punches left in exportdata.
-            If VAll = vbYes Then
+            If ans = vbYes Then
                 ' This deletes with the same range and employee filter as the check above, so
                 ' re-importing does not double the punches.
                 db.Execute("delete from checkinout where  CHECKTIME >='" & D1.Value.Date & " 00:00:00 ' and CHECKTIME <='" & D2.Value.Date & " 23:59:59'" & ST2)

@@ -307,7 +307,7 @@ Partial Public Class export
     End Sub
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim i, a As Integer
-        Dim x123 As Integer = 0
+        Dim xcount As Integer = 0
         Dim x456 As Integer
         Dim xh As Integer
         Dim xx As Integer
@@ -321,11 +321,11 @@ Partial Public Class export
                 ' 0.
                 If IIf(IsDBNull(DG1.Rows(i).Cells(13).Value), 0, DG1.Rows(i).Cells(13).Value) <> 10 Then
                     ' The first counted day must not have code 1.
-                    If x123 = 0 And DG1.Rows(i).Cells(11).Value = 1 Then
+                    If xcount = 0 And DG1.Rows(i).Cells(11).Value = 1 Then
                         MsgBox("تأكد من حضور اول يوم", MsgBoxStyle.OkOnly, xapp)
                         Exit Sub
                     End If
-                    x123 = x123 + 1
+                    xcount = xcount + 1
                     If DG1.Rows(i).Cells(11).Value <> 2 Then
                         xh = DG1.Rows(i).Cells(11).Value
                     End If

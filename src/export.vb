@@ -125,7 +125,7 @@ Partial Public Class export
         Dim e As Integer
         Dim w1, w2 As DateTime
         Dim c, h As Integer
-        Dim aaaa As DateTime
+        Dim xchecktime As DateTime
         Dim xy As Integer
         f = True
         rs15 = New Recordset
@@ -219,7 +219,7 @@ Partial Public Class export
                 mdr.Item(6) = "ساعات عمل"
                 If rs1.Fields("CHECKTYPE").Value = xinvar Then
                     mdr.Item(3) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
-                    aaaa = rs1.Fields("CHECKTIME").Value
+                    xchecktime = rs1.Fields("CHECKTIME").Value
                     mdr.Item(11) = 0
 
                 ElseIf rs1.Fields("CHECKTYPE").Value = "A" Then
@@ -276,9 +276,9 @@ Partial Public Class export
                     End If
                     w1 = dr.Item(2)
                     w2 = dr.Item(3)
-                    aaaa = task_table.Rows(mm).Item(14)
+                    xchecktime = task_table.Rows(mm).Item(14)
                     ' The flag is matched on this employee's CHECKTIME, taken from column 14.
-                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & aaaa & "' and userid = " & ComboBox2.SelectedValue)
+                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & xchecktime & "' and userid = " & ComboBox2.SelectedValue)
                 Else
                     ' Two check-outs in a row: the current row is the one without a check-in, so
                     ' mm is moved to it before its time is flagged.
@@ -287,8 +287,8 @@ Partial Public Class export
                     mm = xy
                     w1 = dr.Item(2)
                     w2 = dr.Item(4)
-                    aaaa = task_table.Rows(mm).Item(14)
-                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & aaaa & "' and userid = " & ComboBox2.SelectedValue)
+                    xchecktime = task_table.Rows(mm).Item(14)
+                    db.Execute("Update checkinout set repeat = 10 where checktime ='" & xchecktime & "' and userid = " & ComboBox2.SelectedValue)
                     task_table.Rows(mm).Item(15) = 6
 
                 End If

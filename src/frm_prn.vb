@@ -18,7 +18,7 @@ Public Class frm_prn
     ''' xtype and the matching fields before showing this form. An xtype with no Case here, such as
     ''' 6, leaves the viewer with no report.
     ''' </summary>
-    Private Sub fm_prn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_prn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mrec As New ADODB.Recordset
 
 
