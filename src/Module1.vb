@@ -105,29 +105,12 @@ Public cnn As SqlConnection
     End Function
     Public Sub crt_dsn()
         Dim strAttributes As String
-        Dim strsqlWpassword, xserver_na, xdatabase, xdsn, xdesc As String
+        Dim xserver_na, xdatabase, xdsn, xdesc As String
         Dim iReturn As Integer
-        Dim yconStr As New StringBuilder
         xserver_na = Trim(xsqlserver)
         xdsn = "employ"
         xdesc = "SQL Server"
         xdatabase = Trim(xsqldata)
-        strsqlWpassword = "ana_data_xx"
-        yconStr.Append("SERVER=")
-        yconStr.Append(xserver_na)
-        yconStr.Append(vbNullChar)
-        yconStr.Append("DSN=")
-        yconStr.Append(xdsn)
-        yconStr.Append(vbNullChar)
-        yconStr.Append("DESCRIPTION=")
-        yconStr.Append(strsqlWpassword)
-        yconStr.Append(vbNullChar)
-        yconStr.Append("DATABASE=")
-        yconStr.Append(xdatabase)
-        yconStr.Append(vbNullChar)
-        yconStr.Append("TRUSTED_CONNECTION=NO")
-        yconStr.Append(vbNullChar)
-        Dim Result = yconStr.ToString
         strAttributes = "SERVER=" & xserver_na & vbNullChar
         strAttributes = strAttributes & "DESCRIPTION=" & xdsn & vbNullChar
         strAttributes = strAttributes & "DSN=" & xdsn & vbNullChar
@@ -797,9 +780,7 @@ rer2:
         Dim rsx As New ADODB.Recordset
         Dim dy1, dy5 As Date
         Dim i2, i3, i, x As Integer
-        Dim t4, t5, t6 As Date
-        dy1 = New Date(599266080000000000)
-        dy1 = New Date(599266080000000000)
+        Dim t4, t5 As Date
 
         rsx.Open("select * from period where emp_code = " & xemp, db)
 
@@ -827,7 +808,6 @@ rer2:
                 dy5 = DateAdd(DateInterval.Minute, i3, dy5)
 
                 t4 = t1
-                t6 = New Date(1900, 1, 2, t4.Hour, t4.Minute, t4.Second)
                 If dy5 < dy1 Then   'عند الانتقال من اليوم الي اليوم
                     ' A punch before the window's start hour lies after midnight, on the next day.
                     If t4.Hour < dy1.Hour Then
@@ -842,7 +822,6 @@ rer2:
 
                 End If
 
-                t6 = New Date(1900, 1, 1, t4.Hour, t4.Minute, t4.Second)
                 If dy5 < dy1 Then
                     t4 = New Date(1900, 1, 2, dy5.Hour, dy5.Minute, dy5.Second)
                 Else

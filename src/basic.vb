@@ -158,7 +158,6 @@ Public Class basic
         Dim AnsR As Integer
         AnsR = MsgBox("سوف يتم حذف الجهاز هل تريد الاستمرار ؟", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, xapp)
         If AnsR = vbYes And DG1.SelectedCells.Count > 0 Then
-            Dim GD As New ADODB.Recordset
             ' Every DevicesP row with the selected row's four octets is removed.
             db.Execute("DELETE From DevicesP WHERE (i_p1 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(6).Value.ToString) & "') AND (i_p2 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(7).Value.ToString) & "') AND (i_p3 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(8).Value.ToString) & "') AND (i_p4 = '" & SqlText(DG1.Rows(DG1.SelectedCells(0).RowIndex).Cells(9).Value.ToString) & "')")
         End If

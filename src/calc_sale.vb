@@ -139,7 +139,7 @@ Public Class calc_sale
         Dim p_ou_dis, p_iu_dis, p_iu_dis_a, do_dis, dd_dis, fn_p, f_to, f_in As Single
         Dim sAIN, allowP, n_sal, n_dd, f_hr, n_dd_cp, ins_v As Single
         Dim p_RR_dis, w_late, late_p, tot_loan, w_v_insin, w_updis_ou As Single
-        Dim w_dis_to, w_dis_in, w_dis_ou, t_sub, t_ext, v_time, tot_ff As Single
+        Dim w_dis_to, w_dis_in, w_dis_ou, t_sub, t_ext, v_time As Single
         Dim v, v1, v_q, n_eT As Single
         Dim updis_f As Double
         Dim d1, d2, f1, f2, e_f1, e_f2, dd1 As Date
@@ -295,7 +295,7 @@ Public Class calc_sale
                                 ' start plus grace. Both inner IIf branches give updiss, so a
                                 ' shift crossing midnight does not move this threshold.
                                 If c_sh_in >= IIf(rsperiod.Fields("p_to").Value < rsperiod.Fields("p_from").Value, IIf(v >= 12, updiss, updiss), updiss) Then
-                                    n_eT = get_time(CType(rs2.Fields("CHECKTIME").Value, DateTime)) - get_time(p_f_dis)
+                                    n_eT = get_time(rs2.Fields("CHECKTIME").Value) - get_time(p_f_dis)
                                     ' A gap of more than 12 hours means the punch fell across
                                     ' midnight from the shift start, so 24 is added. Example:
                                     ' start plus grace 23:15 and a punch at 00:30 gives 0.5 −
@@ -351,7 +351,7 @@ Public Class calc_sale
                                     ' minutes' grace and a punch at 07:50 gives 08:15 − 07:50 =
                                     ' 0.42 hours. A repeated In on the same shift and day adds
                                     ' nothing.
-                                    n_eT = get_time(p_f_dis) - get_time(CType(rs2.Fields("CHECKTIME").Value, DateTime))
+                                    n_eT = get_time(p_f_dis) - get_time(rs2.Fields("CHECKTIME").Value)
                                     If Math.Abs(n_eT) > 12 Then
 
                                     End If
@@ -534,8 +534,6 @@ Public Class calc_sale
                         ElseIf p_f_dis <> Nothing Then
                             x_t1 = CDate(rs2.Fields("CHECKTIME").Value)
                             x_t2 = New Date(p_f_dis.Year, p_f_dis.Month, p_f_dis.Day, p_f_dis.Hour, p_f_dis.Minute, 0)
-                            p_ou_x = New Date(d1.Year, d1.Month, p_f_dis.Day, p_f_dis.Hour, p_f_dis.Minute, 0)
-                            tot_ff = DateDiff(DateInterval.Minute, x_t2, x_t1) / 60
                             tot_n += DateDiff(DateInterval.Minute, x_t2, x_t1) / 60
                             p_f_dis = Nothing
 
@@ -789,7 +787,7 @@ Public Class calc_sale
 
                                 v = get_time(c_sh_in)
                                 If c_sh_in >= IIf(rs3.Fields("p_to").Value < rs3.Fields("p_from").Value, IIf(v >= 12, c_sh_ou, c_sh_ou), c_sh_ou) Then
-                                    n_eT = get_time(CType(rs2.Fields("CHECKTIME").Value, DateTime)) - get_time(p_f_dis)
+                                    n_eT = get_time(rs2.Fields("CHECKTIME").Value) - get_time(p_f_dis)
                                     If Math.Abs(n_eT) > 12 Then n_eT = n_eT + 24
                                     If rr = rs3.Fields("p_code").Value And dd1 = CDate(Format(rs2.Fields("CHECKTIME").Value, "yyyy/MM/dd")) Then
                                         w_in_sin = w_in_sin - ddd_i
@@ -821,7 +819,7 @@ Public Class calc_sale
                                         End If
                                     End If
                                 Else
-                                    n_eT = get_time(p_f_dis) - get_time(CType(rs2.Fields("CHECKTIME").Value, DateTime))
+                                    n_eT = get_time(p_f_dis) - get_time(rs2.Fields("CHECKTIME").Value)
                                     ' Early arrivals wrap the other way: more than 12 hours apart
                                     ' means midnight lies between them, so 24 is taken off.
                                     If Math.Abs(n_eT) > 12 Then n_eT -= 24
@@ -890,8 +888,8 @@ Public Class calc_sale
                                 Else
                                     ' An Out later than p_to by time of day counts as time beyond
                                     ' the shift, and a difference over 12 hours wraps by 24.
-                                    If get_time(CType(rs2.Fields("CHECKTIME").Value, DateTime)) > get_time(CType(rs3.Fields("p_to").Value, DateTime)) Then
-                                        n_eT = get_time(CType(rs2.Fields("CHECKTIME").Value, DateTime)) - get_time(CType(rs3.Fields("p_to").Value, DateTime))
+                                    If get_time(rs2.Fields("CHECKTIME").Value) > get_time(rs3.Fields("p_to").Value) Then
+                                        n_eT = get_time(rs2.Fields("CHECKTIME").Value) - get_time(rs3.Fields("p_to").Value)
                                         If Math.Abs(n_eT) > 12 Then
                                             n_eT = n_eT + 24
                                         End If
@@ -1079,7 +1077,7 @@ Public Class calc_sale
                     rs2.Close()
                     rs2.Open(" select * from checkinout where userid = " & Val(DG1.Rows(r).Cells(0).Value) & " and calc_p_id = " & Val(ComboBox2.SelectedValue) & "  And isnull(repeat,0) <> 10 and (checktype = 'I' Or checktype = 'O')  order by checktime", db)
                     Dim si As Integer = 0
-                    Dim tf, xt_f, xt_t As Date
+                    Dim tf, xt_f As Date
                     While Not rs2.EOF
                         If rs2.Fields("CHECKTYPE").Value = "I" Then
                             xty = rs2.Fields("CHECKTIME").Value
@@ -1090,7 +1088,6 @@ Public Class calc_sale
                                 tf = CDate(rs2.Fields("CHECKTIME").Value)
 
                                 xt_f = New Date(xty.Year, xty.Month, xty.Day, xty.Hour, xty.Minute, 0)
-                                xt_t = New Date(1900, 1, 1, xty.Hour, xty.Minute, 0)
                                 to_t = to_t + DateDiff(DateInterval.Minute, xt_f, tf) / 60
                                 tt = tt + int_in_ou
 
@@ -1238,7 +1235,6 @@ Public Class calc_sale
         End If
         sh = Int(Math.Abs(nu))
         Dim share As Single = nu - sh
-        sm = Int((nu - Int(nu)) * 60)
         sm = share * 60
         If Len(Trim(Str(sh))) > 2 Then
             dec_hr = Strings.Right("000" & sh, 3) & ":" & Strings.Right("00" & Trim(Str(Int(sm))), 2)

@@ -218,7 +218,7 @@ Partial Public Class export
 
                                     ' Parts are not zero-padded. For example, a punch at
                                     ' 2020-03-05 08:07:09 is stored as 2020/3/5 8:7:9.
-                                    rslog.Fields("CHECKTIME").Value = CStr(year & "/" & month & "/" & day & " " & hour & ":" & minute1 & ":" & second1)
+                                    rslog.Fields("CHECKTIME").Value = year & "/" & month & "/" & day & " " & hour & ":" & minute1 & ":" & second1
                                     rslog.Update()
 
 

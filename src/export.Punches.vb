@@ -62,8 +62,8 @@ Partial Public Class export
             ' The first period whose widened window contains the d6 time wins and stops the loop;
             ' p_code stays 0 when nothing matches.
             For ii = 1 To rsp.RecordCount
-                v_from = CType(rsp.Fields("p_from").Value, Date)
-                v_to = CType(rsp.Fields("p_to").Value, Date)
+                v_from = rsp.Fields("p_from").Value
+                v_to = rsp.Fields("p_to").Value
                 xc = DateAdd(DateInterval.Day, 1, ddd)
 
                 ' Only times of day are compared. They are projected onto fixed days: ddd is 1 Jan
@@ -182,8 +182,8 @@ Partial Public Class export
             ddd = New DateTime(1900, 1, 1)
             If rsp.RecordCount <> 0 Then
 
-                v_from = CType(rsp.Fields("p_from").Value, Date)
-                v_to = CType(rsp.Fields("p_to").Value, Date)
+                v_from = rsp.Fields("p_from").Value
+                v_to = rsp.Fields("p_to").Value
                 com = xcom_allow_b * 60
                 dep = xdep_allow_a * 60
                 xc = DateAdd(DateInterval.Day, 1, ddd)

@@ -123,7 +123,6 @@ Partial Public Class export
         Dim rs15 As Recordset
         Dim mdr As DataRow
         Dim e As Integer
-        Dim w1, w2 As DateTime
         Dim c, h As Integer
         Dim xchecktime As DateTime
         Dim xy As Integer
@@ -274,8 +273,6 @@ Partial Public Class export
                         task_table.Rows(mm).Item(5) = "حضور بدون انصراف"
                         task_table.Rows(mm).Item(15) = 6
                     End If
-                    w1 = dr.Item(2)
-                    w2 = dr.Item(3)
                     xchecktime = task_table.Rows(mm).Item(14)
                     ' The flag is matched on this employee's CHECKTIME, taken from column 14.
                     db.Execute("Update checkinout set repeat = 10 where checktime ='" & xchecktime & "' and userid = " & ComboBox2.SelectedValue)
@@ -285,8 +282,6 @@ Partial Public Class export
                     dr.Item(13) = 10
                     dr.Item(5) = "انصراف بدون حضور"
                     mm = xy
-                    w1 = dr.Item(2)
-                    w2 = dr.Item(4)
                     xchecktime = task_table.Rows(mm).Item(14)
                     db.Execute("Update checkinout set repeat = 10 where checktime ='" & xchecktime & "' and userid = " & ComboBox2.SelectedValue)
                     task_table.Rows(mm).Item(15) = 6

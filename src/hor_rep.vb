@@ -66,7 +66,7 @@ Public Class hor_rep
         Dim m1 As New ADODB.Recordset
         m1.Open("select * from tmp_hr", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
-        Dim con As New Integer
+        Dim con As Integer
         Dim s0 As Date
         Dim s1 As Date
         Dim ser As Integer
@@ -100,8 +100,6 @@ Public Class hor_rep
                         ' boundaries. For example, 08:00:50 to 16:30:10 gives 510 minutes, or 8.5
                         ' hours.
                         nw = New Date(s0.Year, s0.Month, s0.Day, s0.Hour, s0.Minute, 0)
-                        Dim nu As Single
-                        nu = DateDiff(DateInterval.Minute, nw, s1) / 60
                         SUMM = SUMM + DateDiff(DateInterval.Minute, nw, s1) / 60
                         m1.Fields("tot").Value = DateDiff(DateInterval.Minute, nw, s1) / 60
                         m1.Update()
@@ -165,9 +163,7 @@ Public Class hor_rep
         Dim f1 As Integer
         Dim ans As String
         sd = nu - h
-        f1 = Int(((nu - Int(nu)) * 60))
-        ' This overwrites the line above. Assigning a Single to an Integer rounds rather than
-        ' truncates.
+        ' Assigning a Single to an Integer rounds rather than truncates.
         f1 = (sd * 60)
         If Len(Trim(Str(h))) > 2 Then
             ans = Strings.Right("000" & h, 3) & ":" & Strings.Right("00" & Trim(Str(Int(f1))), 2)

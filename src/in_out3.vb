@@ -46,7 +46,6 @@ Public Class in_out3
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim rs As New Recordset
-        Dim rsr As Recordset
         Dim i1, i5, i6, i4 As Integer
         Dim t1 As Date
         Dim x As Integer
@@ -62,14 +61,12 @@ Public Class in_out3
         If rs.RecordCount > 0 Then i1 = rs.Fields("Hour").Value
 
         rs.Close()
-        rsr = New Recordset
 
         x = get_pcode(Val(TextBox1.Text), t1)
 
         ' Removing the employee's records for the chosen date first means saving again replaces
         ' that day's pair instead of adding more.
         db.Execute("delete from tmpcheck WHERE (tmpcheck.tuserid = " & Val(TextBox1.Text) & ") and convert(date,[tCHECKTIME])  ='" & d3.Value.Date & "'  ")
-        t1 = New Date(d3.Value.Year, d3.Value.Month, d3.Value.Day, D1.Value.Hour, D1.Value.Minute, 0)
         ' The arrival time from D1 is saved as type 'I' and the departure time from D2 as 'O'.
         ' put_d shows 'I' under column 2 and every other type under column 3, so change both
         ' places together.

@@ -16,12 +16,12 @@ Public Class loan2
     Private Sub loan2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' The amount column is text, so the "0.00" formatting is kept as shown.
-        table.Columns.Add("القيمه", Type.GetType("System.String"))
-        table.Columns.Add("تاريخ السداد", Type.GetType("System.DateTime"))
+        table.Columns.Add("القيمه", GetType(String))
+        table.Columns.Add("تاريخ السداد", GetType(DateTime))
         Dg2.DataSource = table
 
-        table2.Columns.Add("name", Type.GetType("System.String"))
-        table2.Columns.Add("code", Type.GetType("System.String"))
+        table2.Columns.Add("name", GetType(String))
+        table2.Columns.Add("code", GetType(String))
         ComboBox1.DataSource = table2
         ComboBox1.DisplayMember = "name"
         ComboBox1.ValueMember = "code"

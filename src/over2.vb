@@ -33,7 +33,7 @@ Public Class over2
             TextBox1.Text = ""
             TextBox4.Text = ""
             TextBox3.Text = ""
-            D2.Value = New Date(Today.Date.Year, Today.Date.Month, Today.Date.Day, 0, 0, 0)
+            D2.Value = Today
             Exit Sub
         End If
 
