@@ -1,4 +1,4 @@
-' Jobs 9 to 12: check-ins, check-outs, absences and the day's pair (in_out, in_out2, absent, in_out3).
+' Check-ins, check-outs, absences and the day's pair (in_out, in_out2, absent, in_out3).
 Public Class AttendanceTests
     Friend Shared Sub Employee(ByVal code As Integer, ByVal name As String)
         xcom_allow_b = 0.5 : xdep_allow_a = 0.5

@@ -1,4 +1,4 @@
-' Jobs 5 to 8: users, departments, job titles, and zeroing the data.
+' Users, departments, job titles, and zeroing the data.
 Public Class BasicDataTests
     <Test>
     Public Shared Sub User_added_and_a_repeated_password_is_refused()

@@ -1,4 +1,4 @@
-' Job 3: the basic settings form.
+' The basic settings form.
 Public Class BasicTests
     <Test>
     Public Shared Sub Devices_added_refused_when_repeated_or_without_type_and_deleted()

@@ -1,4 +1,4 @@
-' Jobs 13 to 15: deductions and incentives (over1 + over2), loans (loan1 + loan2).
+' Deductions and incentives (over1 + over2), loans (loan1 + loan2).
 Public Class DeductionLoanTests
     <Test>
     Public Shared Sub Deduction_by_time_and_incentive_by_value_listed_edited_and_deleted()

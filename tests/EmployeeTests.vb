@@ -1,4 +1,4 @@
-' Job 4: employees and their shifts (emp_data1), and their readers.
+' Employees and their shifts (emp_data1), and their readers.
 Public Class EmployeeTests
     Private Shared Function NewEmployee(ByVal name As String, ByVal salary As String) As emp_data1
         Dim f = Forms.emp_data1

@@ -1,4 +1,4 @@
-' Jobs 16 and 17: importing attendance and reviewing it (export, prd_add).
+' Importing attendance and reviewing it (export, prd_add).
 Public Class ImportTests
     Private Shared Sub Employees()
         xcom_allow_b = 0.5 : xdep_allow_a = 0.5

@@ -1,4 +1,4 @@
-' Job 1: logging in (form66), and the maintenance entry (maint_src) behind the licence's password.
+' Logging in (form66), and the maintenance entry (maint_src) behind the licence's password.
 Public Class LoginTests
     <Test>
     Public Shared Sub User_password_logs_in_and_loads_basic_settings()

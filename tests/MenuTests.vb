@@ -1,4 +1,4 @@
-' Job 2: every menu item and tool button of the main window opens its form as an MDI child.
+' Every menu item and tool button of the main window opens its form as an MDI child.
 Public Class MenuTests
     <Test>
     Public Shared Sub Each_menu_item_and_tool_button_opens_its_form_as_a_child()

@@ -1,4 +1,4 @@
-' Jobs 18 to 20: payroll of an accounting period (calc_sale), the hours report (hor_rep) and the
+' Payroll of an accounting period (calc_sale), the hours report (hor_rep) and the
 ' report window (frm_prn).
 Public Class PayrollTests
     ' Employee 1 is paid by the day: 3000 a 30-day month, 8 hours a day (12.50 an hour), shift

@@ -1,4 +1,4 @@
-' Job 0: the program started as its launcher starts it reaches the licence check, which refuses.
+' The program started as its launcher starts it reaches the licence check, which refuses.
 Public Class StartTests
     <Test>
     Public Shared Sub Start_reaches_licence_check_runs_activation_and_opens_no_database()
