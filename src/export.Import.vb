@@ -42,7 +42,7 @@ Partial Public Class export
         Dim minute1 As Long
         Dim second1 As Long
         Dim verify As Long
-        Dim workcode As Long
+        Dim inoutmode As Long
         Dim workcode1 As Long
         Dim userid1 As Long
         Dim n As Long
@@ -124,7 +124,7 @@ Partial Public Class export
                                 rslog.Open("select * from exportdata ", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
                                 Label12.Text = "جاري تنزيل البيانات من  " & xip
                                 Me.Refresh()
-                                While CZKEM1.GetGeneralLogDataStr(1, userid1, verify, workcode, ttime)
+                                While CZKEM1.GetGeneralLogDataStr(1, userid1, verify, inoutmode, ttime)
 
                                     ii = ii + 1
                                     x = x + 1
@@ -144,12 +144,12 @@ Partial Public Class export
                                     rslog.Fields("sensorid").Value = 1
                                     rslog.Fields("USERID").Value = userid1
                                     rslog.Fields("VERIFYCODE").Value = verify
-                                    ' A workcode other than 0 or 1 keeps the check type of the
+                                    ' An in/out mode other than 0 or 1 keeps the check type of the
                                     ' previous punch.
-                                    If workcode = 0 Then
+                                    If inoutmode = 0 Then
                                         tchecktype = xinvar
                                     End If
-                                    If workcode = 1 Then
+                                    If inoutmode = 1 Then
                                         tchecktype = xoutvar
                                     End If
                                     rslog.Fields("CHECKTYPE").Value = tchecktype

@@ -21,7 +21,6 @@ Partial Public Class export
     ''' </summary>
     Dim task_table As New DataTable
     Dim emp_table, emp_table2, prd_table, acc_table As New DataTable
-    Dim yyy, mmm As Boolean
 
     Private Sub export_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim rs As New Recordset
@@ -102,7 +101,7 @@ Partial Public Class export
     ''' status.
     ''' </summary>
     Public Sub put_task()
-        Dim mm, dd, yy As Integer
+        Dim mm As Integer
         ' With no employee selected, the grid is emptied and nothing is queried.
         If ComboBox2.Text = "" Then
             task_table.Clear()
@@ -116,17 +115,11 @@ Partial Public Class export
         ' pass below depends on the rows coming in CHECKTIME order.
         rs1.Open("SELECT CHECKINOUT.*,calc_period.calc_period_name, emp_data.em_name, emp_data.Period, emp_data.hour, emp_data.hourn, Period.p_name FROM " & "CHECKINOUT " & "LEFT OUTER JOIN calc_period ON CHECKINOUT.calc_p_id = calc_period.calc_period_id LEFT OUTER JOIN " & "emp_data ON CHECKINOUT.USERID = emp_data.em_code LEFT OUTER JOIN Period ON CHECKINOUT.p_code = Period.p_code" & " where (CHECKTIME >='" & D3.Value.Date & "' and CHECKTIME <'" & DateAdd(DateInterval.Day, 1, D4.Value.Date) & "') " & " and em_code = " & Val(ComboBox2.SelectedValue) & " order by em_code,CHECKTIME,CHECKTYPE", db)
 
-        yyy = False
-        Dim f As Boolean
-        Dim j As Byte
-        j = 0
         Dim rs15 As Recordset
         Dim mdr As DataRow
-        Dim e As Integer
-        Dim c, h As Integer
+        Dim c As Integer
         Dim xchecktime As DateTime
         Dim xy As Integer
-        f = True
         rs15 = New Recordset
         task_table.Clear()
         While Not rs1.EOF
@@ -154,7 +147,6 @@ Partial Public Class export
                 Else
                     mdr.Item(10) = False
                 End If
-                mmm = False
                 ' Column 11 holds the in/out type used for pairing: 0 is a check-in, 1 is a
                 ' check-out and 2 is any other punch. Column 15 holds the status code that picks
                 ' the row colour.
@@ -199,7 +191,6 @@ Partial Public Class export
                     mdr.Item(11) = 1
                 End If
             ElseIf rs1.Fields("Hour").Value = 1 Then
-                yyy = True
                 mdr.Item(0) = IIf(IsDBNull(rs1.Fields("USERID").Value), "", rs1.Fields("USERID").Value)
                 mdr.Item(1) = IIf(IsDBNull(rs1.Fields("em_name").Value), "", rs1.Fields("em_name").Value)
                 mdr.Item(2) = IIf(IsDBNull(rs1.Fields("CHECKTIME").Value), "", rs1.Fields("CHECKTIME").Value)
@@ -249,7 +240,6 @@ Partial Public Class export
             End If
             task_table.Rows.Add(mdr)
             rs1.MoveNext()
-            f = False
 
         End While
 
@@ -295,7 +285,6 @@ Partial Public Class export
             If IIf(IsDBNull(dr.Item(11)), 0, dr.Item(11)) <> 2 Then
                 c = Val(IIf(IsDBNull(dr.Item(11)), 0, dr.Item(11)))
                 mm = xy
-                yy = 0
             Else
 
             End If

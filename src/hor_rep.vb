@@ -187,24 +187,22 @@ Public Class hor_rep
         ' [print] rows are kept per user, so only this user's old rows are removed before
         ' refilling.
         db.Execute("delete from [print] WHERE [user_] ='" & xuser_code & "'")
-        Dim prn As ADODB.Recordset = xrs
         Dim i As Integer
-        prn.Open("select * from [print]where [user_] = '" & xuser_code & "' ", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        xrs.Open("select * from [print]where [user_] = '" & xuser_code & "' ", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         With DG1
             For i = 0 To DG1.Rows.Count - 1
-                prn.AddNew()
+                xrs.AddNew()
                 ' Only four columns are printed. The incentive column is left out.
-                prn.Fields("f1").Value = .Rows.Item(i).Cells(0).Value.ToString
-                prn.Fields("f2").Value = .Rows.Item(i).Cells(1).Value.ToString
-                prn.Fields("f3").Value = .Rows.Item(i).Cells(2).Value.ToString
-                prn.Fields("f4").Value = .Rows.Item(i).Cells(3).Value.ToString
-                prn.Fields("User_").Value = xuser_code
+                xrs.Fields("f1").Value = .Rows.Item(i).Cells(0).Value.ToString
+                xrs.Fields("f2").Value = .Rows.Item(i).Cells(1).Value.ToString
+                xrs.Fields("f3").Value = .Rows.Item(i).Cells(2).Value.ToString
+                xrs.Fields("f4").Value = .Rows.Item(i).Cells(3).Value.ToString
+                xrs.Fields("User_").Value = xuser_code
             Next i
             ' ADO saves the pending record on each AddNew, so one Update after the loop stores the
             ' last row.
-            prn.Update()
+            xrs.Update()
         End With
-        prn = Nothing
         xrs.Close()
         frm_prn.xtype = 7
         frm_prn.ShowDialog()
