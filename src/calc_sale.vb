@@ -137,7 +137,7 @@ Public Class calc_sale
         End If
         Dim sid, fri_pay, wrk_fact, lat_way, abs_cnt, pp1, rr, n_dd1 As Integer
         Dim p_ou_dis, p_iu_dis, p_iu_dis_a, do_dis, dd_dis, fn_p, f_to, f_in As Single
-        Dim sAIN, allowP, n_sal, n_dd, f_hr, n_dd_cp, ins_v As Single
+        Dim hpday, allowP, n_sal, n_dd, f_hr, n_dd_cp, ins_v As Single
         Dim p_RR_dis, w_late, late_p, tot_loan, w_v_insin, w_updis_ou As Single
         Dim w_dis_to, w_dis_in, w_dis_ou, t_sub, t_ext, v_time As Single
         Dim v, v1, v_q, n_eT As Single
@@ -216,7 +216,7 @@ Public Class calc_sale
                 pp1 = rs.Fields("em_code").Value
                 ' Hours per day come from the hour part of hpday. Minutes are dropped, so 07:30
                 ' gives 7.
-                sAIN = IIf(IsDBNull(rs.Fields("hpday").Value), #1:00:00 AM#, rs.Fields("hpday").Value).hour
+                hpday = IIf(IsDBNull(rs.Fields("hpday").Value), #1:00:00 AM#, rs.Fields("hpday").Value).hour
                 ' e_f1 and e_f2 are this employee's own first and last punch. They bound the loan
                 ' sum for daily staff and the deduction sum for hourly staff.
                 rsper.Open("select * from checkinout where userid = " & rs.Fields("em_code").Value & " and  calc_p_id = " & Val(ComboBox2.SelectedValue) & " order by checktime", db)
@@ -243,14 +243,14 @@ Public Class calc_sale
                     n_sal = IIf(IsDBNull(rs.Fields("em_salary").Value), 0, rs.Fields("em_salary").Value)
                     ' A missing day count defaults to 30.
                     n_dd = IIf(IsDBNull(rs.Fields("dcount").Value), 30, rs.Fields("dcount").Value)
-                    sAIN = IIf(IsDBNull(rs.Fields("hpday").Value), #1:00:00 AM#, rs.Fields("hpday").Value).hour
-                    If sAIN = 0 Then
+                    hpday = IIf(IsDBNull(rs.Fields("hpday").Value), #1:00:00 AM#, rs.Fields("hpday").Value).hour
+                    If hpday = 0 Then
                         f_hr = 1
                     Else
                         ' The hourly value of daily-paid staff is salary / days in the month /
                         ' hours per day. Example: 3000 / 30 / 8 = 12.5. A zero hour count gives 1
                         ' instead, so there is no division by zero.
-                        f_hr = n_sal / n_dd / sAIN
+                        f_hr = n_sal / n_dd / hpday
                     End If
 
 
@@ -325,15 +325,15 @@ Public Class calc_sale
                                             ' and 1 or more costs a whole day. Example: an 8-hour
                                             ' day and 40 minutes late (0.67) gives 4 hours.
                                             If Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 0.25 Then
-                                                v_q = sAIN * 0
+                                                v_q = hpday * 0
                                             ElseIf Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) >= 0.25 And Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 0.5 Then
-                                                v_q = sAIN * 0.25
+                                                v_q = hpday * 0.25
                                             ElseIf Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) >= 0.5 And Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 0.75 Then
-                                                v_q = sAIN * 0.5
+                                                v_q = hpday * 0.5
                                             ElseIf Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) >= 0.75 And Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 1 Then
-                                                v_q = sAIN * 0.75
+                                                v_q = hpday * 0.75
                                             Else
-                                                v_q = sAIN * 1
+                                                v_q = hpday * 1
                                             End If
                                             w_late += v_q
                                             w_v_insin += v_q
@@ -552,7 +552,7 @@ Public Class calc_sale
                         If rs2.RecordCount < abs_cnt Then
                             Dim rsnm As New ADODB.Recordset
                             rsnm.Open("Select * from checkinout where userid = " & rs.Fields("em_code").Value & " and calc_p_id = " & Val(ComboBox2.SelectedValue) & " And (isnull(repeat,0) = 10 or checktype = 'A' )  order by checktime", db)
-                            If rsnm.RecordCount > 0 Then tot_n = tot_n + rsnm.RecordCount * sAIN
+                            If rsnm.RecordCount > 0 Then tot_n = tot_n + rsnm.RecordCount * hpday
                             rsnm.Close()
                         Else
 
@@ -707,7 +707,7 @@ Public Class calc_sale
         Dim xt_f_in, xt_f_in_dis, xt_t, p_to_xr, p_ou_xr As Date
         Dim v, v1, v2, n_eT As Single
         Dim p_ou_dis, p_iu_dis, p_iu_dis_a, dd_dis, do_dis, fn_p, f_to, f_in As Single
-        Dim allowP, n_sal, n_dd, sAIN, f_hr, n_dd_cp, ins_v As Single
+        Dim allowP, n_sal, n_dd, hpday, f_hr, n_dd_cp, ins_v As Single
         Dim w_in_sin, w_in_sou, w_in_sin_ou, w_in_sout, ddd_v_in As Single
         Dim u_ou_time, w_in_tt, w_in_ou0, w_in_sou_in, w_in_in0 As Single
         Dim ddd_i As Double
@@ -726,8 +726,8 @@ Public Class calc_sale
                 If rs_in.State = 1 Then rs_in.Close()
                 rs_in.Open("select * from basic", db)
 
-                dd_dis = IIf(IsDBNull(rs_in.Fields("oabs").Value), 1, rs_in.Fields("oabs").Value)
-                do_dis = IIf(IsDBNull(rs_in.Fields("uabs").Value), 1, rs_in.Fields("uabs").Value)
+                do_dis = IIf(IsDBNull(rs_in.Fields("oabs").Value), 1, rs_in.Fields("oabs").Value)
+                dd_dis = IIf(IsDBNull(rs_in.Fields("uabs").Value), 1, rs_in.Fields("uabs").Value)
                 p_ou_dis = 60 * IIf(IsDBNull(rs_in.Fields("com_allow_a").Value), 1, rs_in.Fields("com_allow_a").Value)
                 p_iu_dis = 60 * IIf(IsDBNull(rs_in.Fields("dep_allow_b").Value), 1, rs_in.Fields("dep_allow_b").Value)
                 p_iu_dis_a = 60 * IIf(IsDBNull(rs_in.Fields("dep_allow_a").Value), 1, rs_in.Fields("dep_allow_a").Value)
@@ -756,8 +756,8 @@ Public Class calc_sale
                     allowP = IIf(IsDBNull(rs_in.Fields("allowP_h").Value), 0, rs_in.Fields("allowP_h").Value)
                     n_sal = IIf(IsDBNull(rs_in.Fields("em_salary").Value), 0, rs_in.Fields("em_salary").Value)
                     n_dd = IIf(IsDBNull(rs_in.Fields("dcount").Value), 30, rs_in.Fields("dcount").Value)
-                    sAIN = IIf(IsDBNull(rs_in.Fields("hpday").Value), #1:00:00 AM#, rs_in.Fields("hpday").Value).hour
-                    f_hr = n_sal / n_dd / sAIN
+                    hpday = IIf(IsDBNull(rs_in.Fields("hpday").Value), #1:00:00 AM#, rs_in.Fields("hpday").Value).hour
+                    f_hr = n_sal / n_dd / hpday
                     n_dd1 = CInt(DateDiff("d", time1, r2) + 1)
                     n_dd_cp = n_sal / n_dd * n_dd1
                     ins_v = IIf(IsDBNull(rs_in.Fields("ins_val").Value), 0, rs_in.Fields("ins_val").Value)
@@ -801,15 +801,15 @@ Public Class calc_sale
                                     Else
                                         If lat_way = 1 Then
                                             If Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 0.25 Then
-                                                v2 = sAIN * 0
+                                                v2 = hpday * 0
                                             ElseIf Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) >= 0.25 And Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 0.5 Then
-                                                v2 = sAIN * 0.25
+                                                v2 = hpday * 0.25
                                             ElseIf Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) >= 0.5 And Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 0.75 Then
-                                                v2 = sAIN * 0.5
+                                                v2 = hpday * 0.5
                                             ElseIf Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) >= 0.75 And Math.Round(IIf(n_eT < 0, 0, IIf(n_eT > 24, n_eT - 24, n_eT)), 2) < 1 Then
-                                                v2 = sAIN * 0.75
+                                                v2 = hpday * 0.75
                                             Else
-                                                v2 = sAIN * 1
+                                                v2 = hpday * 1
                                             End If
                                             w_in_sin += v2
                                             ddd_v_in += v2

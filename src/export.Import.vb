@@ -33,7 +33,6 @@ Partial Public Class export
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
 
-        Dim xtdate As DateTime
         Dim result As Boolean
         Dim year As Long
         Dim month As Long
@@ -67,12 +66,10 @@ Partial Public Class export
         PB1.Value = 0
         Me.Refresh()
         Dim rslog As New ADODB.Recordset
-        Dim rsget As New ADODB.Recordset
         Me.Refresh()
 
         Dim MACH As Integer
         Dim XLS As Integer
-        Dim ST1 As String
         Dim ST2 As String
         rsr.Open("select * from basic", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         MACH = IIf(IsDBNull(rsr.Fields("mach").Value), 0, rsr.Fields("mach").Value)
@@ -286,7 +283,6 @@ Partial Public Class export
         rsr.Open("select * from exportdata where CHECKTIME >='" & D1.Value.Date & " 00:00:00'  and CHECKTIME <='" & D2.Value.Date & " 23:59:59' " & ST2 & " Order By checktime", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         rsrm.Open("select USERID,CHECKTIME,CHECKTYPE,sensorid,p_code from checkinout", db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         write_log("export === 6")
-        Dim tdate As DateTime
         Dim p_code As Integer
         Dim irow As Long
         For irow = 1 To rsr.RecordCount
@@ -301,7 +297,6 @@ Partial Public Class export
             rsrm.Fields("CHECKTYPE").Value = rsr.Fields("CHECKTYPE").Value
             rsrm.Fields("sensorid").Value = rsr.Fields("sensorid").Value
             rsrm.Fields("p_code").Value = p_code
-            tdate = rsr.Fields("CHECKTIME").Value
             rsr.MoveNext()
         Next
         ' After the For loop irow is RecordCount + 1, so it is greater than 1 only when at least
@@ -313,7 +308,7 @@ Partial Public Class export
         rsrm.Close()
 
         rsr.Close()
-        Dim rstemp, rsr_inout, rsget_tmp As New ADODB.Recordset
+        Dim rstemp, rsr_inout As New ADODB.Recordset
 
         ' tmpcheck rows of the range and employee imported are copied with sensorid 1 and keep
         ' their own tpcode, with no period matching.
